@@ -1,0 +1,9 @@
+Imports System.Windows
+Imports System.Windows.Controls
+
+''' <summary>
+''' Pairs with the x:Class in the matching XAML and adds no members.
+''' </summary>
+Public Class ucGarrolorLicenseHelper
+
+End Class

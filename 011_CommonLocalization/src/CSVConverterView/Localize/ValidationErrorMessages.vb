@@ -1,0 +1,29 @@
+Namespace CSVConverterView.Localize
+    Friend Class ValidationErrorMessages
+
+        ''' <summary>
+        ''' Writes two validation texts for the codes "de", "gb" or "cz"; other codes add nothing.
+        ''' Keys carry the ".ErrorMessage" suffix and must be identical in all three branches. On
+        ''' failure a warning is shown and the remaining keys are skipped.
+        ''' </summary>
+        Public Shared Sub Create(ByRef w As System.Resources.ResXResourceWriter, ByVal sLanguage As String)
+            Dim sERROR_MSG As String = String.Format("{0} - Sub New()", "ValidationErrorMessages")
+            Try
+                Select Case sLanguage
+                    Case "de"
+                        w.AddResource("SternIstKeinGültigesZeichen.ErrorMessage", "'*' ist kein gültiges Zeichen")
+                        w.AddResource("DiesesNormteilIstBereitsVorhanden.ErrorMessage", "Diese Normteil ist bereits vorhanden")
+                    Case "gb"
+                        w.AddResource("SternIstKeinGültigesZeichen.ErrorMessage", "'*' is not a valid character")
+                        w.AddResource("DiesesNormteilIstBereitsVorhanden.ErrorMessage", "This standard part alsready exists")
+                    Case "cz"
+                        w.AddResource("SternIstKeinGültigesZeichen.ErrorMessage", "'*' není platný znak")
+                        w.AddResource("DiesesNormteilIstBereitsVorhanden.ErrorMessage", "Tato standardní část již existuje")
+                End Select
+            Catch ex As System.Exception
+                System.Windows.MessageBox.Show(ex.Message, sERROR_MSG, System.Windows.MessageBoxButton.OK, System.Windows.MessageBoxImage.Warning)
+            End Try
+        End Sub
+
+    End Class
+End Namespace
