@@ -132,11 +132,11 @@ Public Structure Alignments
                         ' is derived from it, and the third axis is then recomputed so it is
                         ' perpendicular to the primary.
                         ThirdAxis.IJK(dSecondAxisI, dSecondAxisJ, dSecondAxisK)
-                        VectorCrossProduct(FirstAxis, ThirdAxis, SecondAxis)
+                        VectorCrossProduct(ThirdAxis, FirstAxis, SecondAxis)
 
                         VectorNormalize(SecondAxis)
 
-                        VectorCrossProduct(SecondAxis, FirstAxis, ThirdAxis)
+                        VectorCrossProduct(FirstAxis, SecondAxis, ThirdAxis)
 
                         VectorNormalize(ThirdAxis)
 
@@ -159,11 +159,11 @@ Public Structure Alignments
                             dSecondAxisK = -dSecondAxisK
                         End If
                         FirstAxis.IJK(dSecondAxisI, dSecondAxisJ, dSecondAxisK)
-                        VectorCrossProduct(SecondAxis, FirstAxis, ThirdAxis)
+                        VectorCrossProduct(FirstAxis, SecondAxis, ThirdAxis)
 
                         VectorNormalize(ThirdAxis)
 
-                        VectorCrossProduct(ThirdAxis, SecondAxis, FirstAxis)
+                        VectorCrossProduct(SecondAxis, ThirdAxis, FirstAxis)
 
                         VectorNormalize(FirstAxis)
 
@@ -221,11 +221,11 @@ Public Structure Alignments
                             dSecondAxisK = -dSecondAxisK
                         End If
                         SecondAxis.IJK(dSecondAxisI, dSecondAxisJ, dSecondAxisK)
-                        VectorCrossProduct(ThirdAxis, SecondAxis, FirstAxis)
+                        VectorCrossProduct(SecondAxis, ThirdAxis, FirstAxis)
 
                         VectorNormalize(FirstAxis)
 
-                        VectorCrossProduct(FirstAxis, ThirdAxis, SecondAxis)
+                        VectorCrossProduct(ThirdAxis, FirstAxis, SecondAxis)
 
                         VectorNormalize(SecondAxis)
 

@@ -11,6 +11,7 @@ Imports System.Windows.Threading
 <Serializable> _
 Public Class MTObservableCollection(Of T)
     Inherits ObservableCollection(Of T)
+    Implements INotifyCollectionChanged
 
     ''' <summary>
     ''' Occurs when the collection changes, either by adding or removing an item.
@@ -18,7 +19,7 @@ Public Class MTObservableCollection(Of T)
     ''' <remarks>
     ''' see <see cref="INotifyCollectionChanged"/>
     ''' </remarks>
-    Public Shadows Event CollectionChanged As NotifyCollectionChangedEventHandler
+    Public Shadows Event CollectionChanged As NotifyCollectionChangedEventHandler Implements INotifyCollectionChanged.CollectionChanged
 
     ''' <summary>
     ''' <see cref="ObservableCollection(Of T).OnCollectionChanged"/>
@@ -47,8 +48,7 @@ Public Class MTObservableCollection(Of T)
                         ' The call is queued and runs later, so the change details may no
                         ' longer match the list. A Reset makes the subscriber re-read
                         ' everything instead.
-                        dispatcherObject.Dispatcher.BeginInvoke(New Action(Sub() action(Me, New NotifyCollectionChangedEventArgs(Specialized.NotifyCollectionChangedAction.Reset))), _
-                                                                DispatcherPriority.DataBind)
+                        dispatcherObject.Dispatcher.BeginInvoke(DispatcherPriority.DataBind, New Action(Sub() action(Me, New NotifyCollectionChangedEventArgs(Specialized.NotifyCollectionChangedAction.Reset))))
                         ' to tell the collection is changes strongly 
                         Continue For
                     End If

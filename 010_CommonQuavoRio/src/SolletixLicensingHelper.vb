@@ -248,14 +248,14 @@ Public Class SolletixLicensingHelper
             Trace.WriteLine(String.Format("{0} - fullNameMyHaspDLL = {1}", "IsMTAConverterLizensePresentLMSOrDongle", fullNameMyHaspDLL))
 
             '' check the LMS 
-            outIsMTALicensePresentOnLMS = SolletixLicensingHelper.IsMTAConverterLizensePresentOnLMS("MTA Converter", lmsLicenseServers)
+            outIsMTALicensePresentOnLMS = SolletixLicensingHelper.IsMTAConverterLizensePresentOnLMS(lizensOption, lmsLicenseServers)
             Trace.WriteLine(String.Format("{0} - outIsMTALicensePresentOnLMS = {1}", "IsMTAConverterLizensePresentLMSOrDongle", outIsMTALicensePresentOnLMS))
             ' The LMS query above runs regardless of useLMSLicensing. The dongle is only queried
             ' when LMS is off or did not have the option. When the dongle is skipped,
             ' outIsMTALicensePresentOnDongle keeps whatever value the caller passed in.
             If Not useLMSLicensing OrElse Not outIsMTALicensePresentOnLMS Then
                 '' check the Dongle
-                outIsMTALicensePresentOnDongle = SolletixLicensingHelper.IsMTAConverterLizensePresentOnDongle("MTA Converter", fullNameMyHaspDLL)
+                outIsMTALicensePresentOnDongle = SolletixLicensingHelper.IsMTAConverterLizensePresentOnDongle(lizensOption, fullNameMyHaspDLL)
                 Trace.WriteLine(String.Format("{0} - outIsMTALicensePresentOnDongle = {1}", "IsMTAConverterLizensePresentLMSOrDongle", outIsMTALicensePresentOnDongle))
             End If
 

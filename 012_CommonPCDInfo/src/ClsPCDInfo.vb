@@ -1171,6 +1171,7 @@ Public Class ClsPCDInfo
                 ' ... User Options Recall Alignment / Probe / Calling Subroutine
                 WSettingsHandler = New ClsSettingsHandlerWrapped(Me)
                 _PcdSearchOptions = GetSearchOptions()
+                Licensing = New ClsLizensing(Me)
             Catch ex As Exception
                 Trace.WriteLine($"{sMethodName} {"Error while reading SearchOptions"}: {ex.Message}")
             End Try
@@ -1263,8 +1264,8 @@ Public Class ClsPCDInfo
                                 ' "PCDMIS_2019_R2" gives "PCDMIS 2019 R2"). Element 8 names the
                                 ' plugin subkey, and element 9 selects "x86" or "x64".
                                 Dim sInstallSourceSplit As String() = InstallSource1.Split("\"c)
-                                ' With fewer than seven parts the entry is skipped entirely.
-                                If sInstallSourceSplit.Length >= 7 Then
+                                ' With fewer than ten parts the entry is skipped entirely.
+                                If sInstallSourceSplit.Length >= 10 Then
 
                                     Select Case sInstallSourceSplit(6)
                                         Case "PC-DMIS-Versions"

@@ -207,7 +207,6 @@ Public Class ClsSettingsHandlerWrapped
             ' A non-zero private part is appended. For example, private part 345 turns "2022.2"
             ' into "2022.2_Build345".
             If pcdInfo.FilePrivatePart <> 0 Then
-                Debugger.Break()
                 aPCDVersionString = aPCDVersionString & "_" & "Build" & CType(pcdInfo.FilePrivatePart, String)
             End If
             OutValue = aPCDVersionString

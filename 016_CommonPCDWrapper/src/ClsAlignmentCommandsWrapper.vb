@@ -28,7 +28,6 @@ Public Class ClsAlignmentCommandsWrapper
 
         Try
             Me.Uid = _uid
-            Dim AlignmentCmd As PCDLRN.AlignCmnd = Uid.AlignmentUid
             ' If no command is found, the object is left with ID Nothing, an empty
             ' WAlignCommands and no iterative command.
             Cmd = Me.Uid.FindCommandAndPositionCursorBehindIt()

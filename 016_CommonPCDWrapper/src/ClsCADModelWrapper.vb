@@ -84,6 +84,9 @@ Public Class ClsCADModelWrapper
         CADIntersectLine = CadModel.CADIntersectLine(linePointX, linePointY, linePointZ, lineVectorI, lineVectorJ, lineVectorK, geometryFilterFlags, vectorOption, surfaceBoundaryOption, lineIntersectFlags, pIntersectPointX, pIntersectPointY, pIntersectPointZ, pIntersectVectorI, pIntersectVectorJ, pIntersectVectorK, pCadHandle)
 
     End Function
+    Public Function CADProjectPoint(pointX As Double, pointY As Double, pointZ As Double, geometryFilterFlags As ENUM_CAD_GEOMETRY_FILTER_FLAGS, vectorOption As ENUM_CAD_VECTOR_OPTION, surfaceBoundaryOption As ENUM_CAD_SURFACE_BOUNDARY_OPTION, ByRef pProjectPointX As Double, ByRef pProjectPointY As Double, ByRef pProjectPointZ As Double, ByRef pProjectVectorI As Double, ByRef pProjectVectorJ As Double, ByRef pProjectVectorK As Double, ByRef pCadHandle As CadHandle) As ENUM_CAD_RESULT Implements ICadModel.CADProjectPoint
+        CADProjectPoint = CadModel.CADProjectPoint(pointX, pointY, pointZ, geometryFilterFlags, vectorOption, surfaceBoundaryOption, pProjectPointX, pProjectPointY, pProjectPointZ, pProjectVectorI, pProjectVectorJ, pProjectVectorK, pCadHandle)
+    End Function
     Public Function CADModelFile() As String Implements ICadModel.CADModelFile
         CADModelFile = CadModel.CADModelFile
     End Function

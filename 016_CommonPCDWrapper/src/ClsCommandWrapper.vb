@@ -605,7 +605,7 @@ Public Class ClsCommandWrapper
 
     Public Overrides Function ToString() As String
         If Me.Uid IsNot Nothing Then
-            Return MyBase.ToString ' MyBase.ToString is the ToString of Me.Uid
+            Return Uid.ToString
         ElseIf Not String.IsNullOrEmpty(ID) Then
             Return String.Format(System.Globalization.CultureInfo.CurrentCulture, "{0}", ID)
         Else
@@ -635,7 +635,6 @@ Public Class ClsCommandWrapper
                 End If
             ElseIf Me.BothArms Then
                 If _PP.CurrentArm <> PCDLRN.eArmNumber.eArm1 Then
-                    Stop
                     Trace.WriteLine($"Switch arm environment _PP.CurrentArm from {_PP.CurrentArm} to 1 (MasterArm) for feature {ID}")
                     _PP.CurrentArm = PCDLRN.eArmNumber.eArm1
                 End If
@@ -745,11 +744,11 @@ Public Class ClsCommandWrapper
         Me.Cmd.Mark()
     End Sub
 
-    Public Function GetText(DataType As ENUM_FIELD_TYPES, TypeIndex As Integer) As String Implements Command.GetText
+    Public Function GetText(DataType As ENUM_FIELD_TYPES, Optional TypeIndex As Integer = 0) As String Implements Command.GetText
         Return Me.Cmd.GetText(DataType, TypeIndex)
     End Function
 
-    Public Function PutText(NewVal As String, DataType As ENUM_FIELD_TYPES, TypeIndex As Integer) As Boolean Implements Command.PutText
+    Public Function PutText(NewVal As String, DataType As ENUM_FIELD_TYPES, Optional TypeIndex As Integer = 0) As Boolean Implements Command.PutText
         Return Me.Cmd.PutText(NewVal, DataType, TypeIndex)
     End Function
 
@@ -795,7 +794,7 @@ Public Class ClsCommandWrapper
         Return Me.Cmd.SetBothArms()
     End Function
 
-    Public Function SetToggleString(ToggleIndex As Integer, DataType As ENUM_FIELD_TYPES, TypeIndex As Integer) As Boolean Implements Command.SetToggleString
+    Public Function SetToggleString(ToggleIndex As Integer, DataType As ENUM_FIELD_TYPES, Optional TypeIndex As Integer = 0) As Boolean Implements Command.SetToggleString
         Return Me.Cmd.SetToggleString(ToggleIndex, DataType, TypeIndex)
     End Function
 
@@ -1367,7 +1366,7 @@ Public Class ClsCommandWrapper
             Return Me.Cmd.ShowIDOnCad
         End Get
         Set(value As Boolean)
-            Me.Cmd.ShowIDOnCad = True
+            Me.Cmd.ShowIDOnCad = value
         End Set
     End Property
 
@@ -1598,7 +1597,7 @@ Public Class ClsCommandWrapper
         End Get
     End Property
 
-    Public ReadOnly Property GetToggleValue(DataType As ENUM_FIELD_TYPES, TypeIndex As Integer) As Integer Implements PCDLRN.Command.GetToggleValue
+    Public ReadOnly Property GetToggleValue(DataType As ENUM_FIELD_TYPES, Optional TypeIndex As Integer = 0) As Integer Implements PCDLRN.Command.GetToggleValue
         Get
             Return Me.Cmd.GetToggleValue(DataType, TypeIndex)
         End Get

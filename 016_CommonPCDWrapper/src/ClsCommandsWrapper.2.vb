@@ -210,7 +210,7 @@ Partial Public Class ClsCommandsWrapper
         End If
 
         Me.Cmds = Me.PP.Commands
-        Me.Localize = TryCast(Application.Current.TryFindResource("AppLocalize"), LocalizeCSV)
+        Me.Localize = TryCast(Windows.Application.Current.TryFindResource("AppLocalize"), LocalizeCSV)
         Me.StatusBarInfo = New ClsStatusBarInfo
 
         Me.WCommandsPCD = New ClsCommandsWrapperPCD(Me.Cmds)
@@ -220,7 +220,7 @@ Partial Public Class ClsCommandsWrapper
 
         ' IIf evaluates both arguments, so the Resources lookup runs even when TryFindResource
         ' found nothing. CBool turns a Nothing result into False.
-        Me.IsMultiThreadingEnabled = CBool(IIf(Application.Current.TryFindResource("IsMultiThreadingEnabled") IsNot Nothing, Application.Current.Resources("IsMultiThreadingEnabled"), False))
+        Me.IsMultiThreadingEnabled = CBool(IIf(Windows.Application.Current.TryFindResource("IsMultiThreadingEnabled") IsNot Nothing, Windows.Application.Current.Resources("IsMultiThreadingEnabled"), False))
 
         ' Example with 8 processors: 4 threads below 1000 commands, 6 threads from 1000 to
         ' 9999, and 8 threads from 10000.

@@ -168,7 +168,7 @@ Partial Public Class ClsCommandsWrapper
                 ' The counter is shared by all areas and incremented before the lookup.
                 ' Skipped indexes still advance progress, and the value is a running count
                 ' across all threads starting at 1.
-                Dim currentProgress As Integer = Threading.Interlocked.Increment(_progressCounter)
+                Dim currentProgress As Integer = System.Threading.Interlocked.Increment(_progressCounter)
 
                 ' A missing index breaks into an attached debugger and is skipped. The counter
                 ' has already moved on.
@@ -250,7 +250,7 @@ Partial Public Class ClsCommandsWrapper
                     Return
                 End If
 
-                Dim currentProgress As Integer = Threading.Interlocked.Increment(_progressCounter)
+                Dim currentProgress As Integer = System.Threading.Interlocked.Increment(_progressCounter)
 
                 If Not SortedUidDictionary.TryGetValue(i, UidOfCmd) Then
                     Debugger.Break()
@@ -567,7 +567,7 @@ Partial Public Class ClsCommandsWrapper
             For i As Integer = readArea.StartIndex To readArea.EndIndex
                 cancellationToken.ThrowIfCancellationRequested()
 
-                Dim currentProgress As Integer = Threading.Interlocked.Increment(_progressCounter)
+                Dim currentProgress As Integer = System.Threading.Interlocked.Increment(_progressCounter)
 
                 If Not SortedUidDictionary.TryGetValue(i, UidOfCmd) Then
                     Debugger.Break()

@@ -121,6 +121,14 @@ Public Class ClsCommandsWrapperPCD
         Return blnResult
     End Function
 
+    Public Function SetCurrentCommand(ByVal Command As PCDLRN.Command) As Boolean Implements PCDLRN.ICommands.SetCurrentCommand
+        Return Cmds.SetCurrentCommand(Command)
+    End Function
+
+    Public Function RemoveCommandRange(ByVal StartCommand As PCDLRN.Command, ByVal EndCommand As PCDLRN.Command) As Boolean Implements PCDLRN.ICommands.RemoveCommandRange
+        Return Cmds.RemoveCommandRange(StartCommand, EndCommand)
+    End Function
+
     Public Function MarkAll(ByVal MarkManual As Boolean) As Boolean Implements PCDLRN.ICommands.MarkAll
         Dim blnResult As Boolean
         blnResult = Cmds.MarkAll(MarkManual)

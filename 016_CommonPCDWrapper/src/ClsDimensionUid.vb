@@ -24,7 +24,7 @@ Public Class ClsDimensionUid
 
             'check für Assertion -> sollte schon stimmen, das die Uid ein ESP kommando ist
             Dim obcmd As PCDLRN.Command = Cmds.FindByUniqueID(Hi, Lo)
-            Dim wcmd As New ClsCommandWrapper(obcmd, Nothing)
+            Dim wcmd As New ClsCommandWrapper(obcmd)
 
             If Not wcmd.ID.StartsWith("ESP") Then
                 Return Nothing
@@ -43,7 +43,7 @@ Public Class ClsDimensionUid
             For iCount As Int32 = 1 To 20
 
                 obcmd.[Next]()
-                PoorMan1 = New ClsCommandWrapper(obcmd, Nothing)
+                PoorMan1 = New ClsCommandWrapper(obcmd)
 
                 If PoorMan1.Type = PCDLRN.OBTYPE.OB_START_DO Then
                     Exit For
@@ -61,7 +61,7 @@ Public Class ClsDimensionUid
                 For iCount As Int32 = 1 To 20
                     obcmd.Next()
 
-                    PoorMan2 = New ClsCommandWrapper(obcmd, Nothing)
+                    PoorMan2 = New ClsCommandWrapper(obcmd)
 
                     If PoorMan2.Type = PCDLRN.OBTYPE.OB_START_DO Then
                         Exit For
@@ -91,7 +91,7 @@ Public Class ClsDimensionUid
                         Exit For
                     End If
 
-                    wcmd2 = New ClsCommandWrapper(obcmd, Nothing)
+                    wcmd2 = New ClsCommandWrapper(obcmd)
 
                     Last = wcmd2.Uid
 

@@ -23,16 +23,16 @@ Public Class ClsFeatureCommandWrapper
     Private _IsGenericFeature As Boolean
 
     Private _IsTheoCenterInitialized As Boolean = False
-    Private _TheoCenter As Point
-    Private _MeasCenter As Point
+    Private _TheoCenter As Math.SOLLETIX.Point
+    Private _MeasCenter As Math.SOLLETIX.Point
 
     Private _MeasVector As Vektor3
     Private _TheoVector As Vektor3
 
     Private _IsESF As Boolean
     Private _AutoMoveType As Common.CommonEnumerations.ENUM_AUTOMOVE
-    Private _RetractMove As Point
-    Private _PrehitMove As Point
+    Private _RetractMove As Math.SOLLETIX.Point
+    Private _PrehitMove As Math.SOLLETIX.Point
 
     ' Helper vars:
     Private _IsMoveBeforeEqualMoveAfter As Boolean
@@ -65,7 +65,6 @@ Public Class ClsFeatureCommandWrapper
                         Trace.WriteLine($"Switch arm environment _PP.CurrentArm from {_PP.CurrentArm} to 2 (SlaveArm) for feature {Me.ID}")
                         _PP.CurrentArm = PCDLRN.ENUM_ARM.SLAVE_ARM
                     ElseIf (mCmd.BothArms = True) AndAlso (_PP.CurrentArm <> PCDLRN.ENUM_ARM.MASTER_ARM) Then
-                        Debugger.Break()
                         Trace.WriteLine($"Switch arm environment _PP.CurrentArm from {_PP.CurrentArm} to 1 (MasterArm) for feature {Me.ID}")
                         _PP.CurrentArm = PCDLRN.ENUM_ARM.MASTER_ARM
                     End If
@@ -148,7 +147,7 @@ Public Class ClsFeatureCommandWrapper
 
         For I As Integer = 1 To AmountOfIterationsToFindeFeatureEndDimension
             mCmd.Next()
-            Dim mCmdWrapper As New ClsCommandWrapper(mCmd, Nothing)
+            Dim mCmdWrapper As New ClsCommandWrapper(mCmd)
 
             If mCmdWrapper.IsDimension AndAlso mCmdWrapper.Type = PCDLRN.OBTYPE.COMMAND_DIM Then
                 Do While mCmdWrapper.IsDimension
@@ -164,16 +163,16 @@ Public Class ClsFeatureCommandWrapper
                         Do While mCmdWrapper.IsDimension
                             ' search until end of dimension
                             mCmd.Next()
-                            mCmdWrapper = New ClsCommandWrapper(mCmd, Nothing)
+                            mCmdWrapper = New ClsCommandWrapper(mCmd)
                         Loop
 
                         ' This records the command reached once the dimension lines end. It is
                         ' the result when the following dimension belongs to another feature
                         ' or the block ends.
-                        wReturn = New ClsCommandWrapper(mCmd, Nothing)
+                        wReturn = New ClsCommandWrapper(mCmd)
                         ' still another dimension
                         mCmd.Next()
-                        mCmdWrapper = New ClsCommandWrapper(mCmd, Nothing)
+                        mCmdWrapper = New ClsCommandWrapper(mCmd)
                     End If
                 Loop
 
@@ -321,13 +320,13 @@ Public Class ClsFeatureCommandWrapper
     ''' the offset is prehit plus the theoretical radius, so prehit 2 with diameter 10 gives 7.
     ''' If an exception occurs, the message is shown and TheoCenter is returned unchanged.
     ''' </summary>
-    Public Function ComputePrehitMove(_Prehit As Double, _TDiam As Double) As Point
+    Public Function ComputePrehitMove(_Prehit As Double, _TDiam As Double) As Math.SOLLETIX.Point
         Const SubName As String = NameOf(ComputePrehitMove)
         Dim ClassAndSubName As String = $"{ConstClassName} - {SubName}"
         Dim _Offset As Double = 0.0
         ' Initialising with TheoCenter triggers its lazy read before the auto-move settings
         ' are loaded. It also makes TheoCenter the result on failure.
-        Dim _RetVal As Point = Me.TheoCenter
+        Dim _RetVal As Math.SOLLETIX.Point = Me.TheoCenter
 
         Try
             EnsureAutoMoveInitialized()
@@ -357,11 +356,11 @@ Public Class ClsFeatureCommandWrapper
     ''' retract plus the radius, so retract 3 with diameter 8 gives 7. If an exception occurs,
     ''' the message is shown and Nothing is returned, unlike ComputePrehitMove.
     ''' </summary>
-    Public Function ComputeRetractMove(_Retract As Double, _TDiam As Double) As Point
+    Public Function ComputeRetractMove(_Retract As Double, _TDiam As Double) As Math.SOLLETIX.Point
         Const SubName As String = NameOf(ComputeRetractMove)
         Dim ClassAndSubName As String = $"{ConstClassName} - {SubName}"
         Dim _Offset As Double = 0.0
-        Dim _RetVal As Point = Nothing
+        Dim _RetVal As Math.SOLLETIX.Point = Nothing
 
         Try
             EnsureAutoMoveInitialized()
@@ -618,7 +617,7 @@ Public Class ClsFeatureCommandWrapper
         End Set
     End Property
 
-    Public Property TheoCenter As Point
+    Public Property TheoCenter As Math.SOLLETIX.Point
         Get
             ' The flag is set before the read, so a failed read is not retried. It leaves a
             ' default Point that later calls return.
@@ -634,19 +633,19 @@ Public Class ClsFeatureCommandWrapper
 
                     mFeatCmd.GetPoint(PCDLRN.FPOINT_TYPES.FPOINT_TYPES_Center, PCDLRN.FDATA_DATASET.FDATA_THEORETICAL, _xValue, _yValue, _zValue)
 
-                    _TheoCenter = New Point With {
+                    _TheoCenter = New Math.SOLLETIX.Point With {
                         .X = _xValue,
                         .Y = _yValue,
                         .Z = _zValue
                     }
                 Catch ex As Exception
-                    _TheoCenter = New Point
+                    _TheoCenter = New Math.SOLLETIX.Point
                 End Try
             End If
 
             Return _TheoCenter
         End Get
-        Set(ByVal value As Point)
+        Set(ByVal value As Math.SOLLETIX.Point)
             _TheoCenter = value
             ' Assigning Nothing clears the flag, so the next read fetches the centre from the
             ' command again.
@@ -654,7 +653,7 @@ Public Class ClsFeatureCommandWrapper
         End Set
     End Property
 
-    Public Property MeasCenter() As Point
+    Public Property MeasCenter() As Math.SOLLETIX.Point
         Get
             ' The measured centre is read once, in part coordinates on the evaluation plane,
             ' using the alignment in effect at this feature. Later executions are not seen
@@ -668,7 +667,7 @@ Public Class ClsFeatureCommandWrapper
             End If
             Return _MeasCenter
         End Get
-        Set(ByVal value As Point)
+        Set(ByVal value As Math.SOLLETIX.Point)
             _MeasCenter = value
         End Set
     End Property
@@ -749,11 +748,11 @@ Public Class ClsFeatureCommandWrapper
     ''' <summary>
     ''' ComputeRetractMove does not store its result here. Callers assign this themselves.
     ''' </summary>
-    Public Property RetractMove As Point
+    Public Property RetractMove As Math.SOLLETIX.Point
         Get
             Return _RetractMove
         End Get
-        Set(ByVal value As Point)
+        Set(ByVal value As Math.SOLLETIX.Point)
             _RetractMove = value
         End Set
     End Property
@@ -761,11 +760,11 @@ Public Class ClsFeatureCommandWrapper
     ''' <summary>
     ''' ComputePrehitMove does not store its result here. Callers assign this themselves.
     ''' </summary>
-    Public Property PrehitMove As Point
+    Public Property PrehitMove As Math.SOLLETIX.Point
         Get
             Return _PrehitMove
         End Get
-        Set(ByVal value As Point)
+        Set(ByVal value As Math.SOLLETIX.Point)
             _PrehitMove = value
         End Set
     End Property
@@ -815,7 +814,6 @@ Public Class ClsFeatureCommandWrapper
         End Get
         Set(value As String)
             Command?.PutText(value, PCDLRN.ENUM_FIELD_TYPES.FIELD_FEAT_ID)
-            Throw New NotImplementedException()
         End Set
     End Property
     Public Property NumHits As Integer
@@ -1049,7 +1047,7 @@ Public Class ClsFeatureCommandWrapper
             _RMeasFeature = ResName1
         End If
 
-        Return rmeasfeatureID
+        Return _RMeasFeature
 
     End Function
 

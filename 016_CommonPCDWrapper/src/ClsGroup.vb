@@ -102,8 +102,8 @@ Public Class ClsGroup
         Dim retVal As Boolean = False
         Dim fn As String = String.Format("{0} - {1}", ConstClassName, "SelectExecutionBlock")
         Try
-            Dim cwStartGroupCommand = New ClsCommandWrapper(Me.StartGroupUid.FindCommandFromUid, Nothing)
-            Dim cwEndGrouCommand = New ClsCommandWrapper(Me.StartGroupUid.Group.EndGroupUid.FindCommandFromUid, Nothing)
+            Dim cwStartGroupCommand = New ClsCommandWrapper(Me.StartGroupUid.FindCommandFromUid)
+            Dim cwEndGrouCommand = New ClsCommandWrapper(Me.StartGroupUid.Group.EndGroupUid.FindCommandFromUid)
 
             ' The end command comes from the start uid's own Group, not from this instance's
             ' EndGroupUid.

@@ -98,7 +98,7 @@ Partial Public Class ClsLoadCommandWrapper
         Try
             ' The order matters here. Probe changes are cancelled and COM references released
             ' before the temporary load command is removed from the program.
-            wProbes = New ClsProbesWrapper(Pp.Probes)
+            Dim wProbes = New ClsProbesWrapper(Pp.Probes)
             wProbes.CancelChanges()
             ' FinalReleaseComObject drops every runtime-callable-wrapper reference to the object.
             ' The forced collection and WaitForPendingFinalizers let any remaining wrappers

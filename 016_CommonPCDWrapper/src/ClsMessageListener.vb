@@ -44,12 +44,7 @@ Public Class ClsMessageListener
         Me.Messenger.Register(Of UpdateStatusBar)(Me,
             Sub(r, m)
                 Dim StatusBarInfo As ClsStatusBarInfo = m.StatusBarInfo
-                Dim Hauptaktivität = Nothing
-                If Hauptaktivität Is Nothing Then
-                    System.Diagnostics.Debugger.Break()
-                Else
-                    Hauptaktivität.Hauptaktivität.Text = StatusBarInfo.Message
-                End If
+                StatusBarInfo?.IProgress?.Report(StatusBarInfo)
             End Sub)
     End Sub
 

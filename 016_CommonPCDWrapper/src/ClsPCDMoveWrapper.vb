@@ -55,4 +55,22 @@ Public Class ClsPCDMoveWrapper
             MoveCommand.XYZ = value
         End Set
     End Property
+
+    Public Property Direction As MOVEDIRECTION Implements MoveCmd.Direction
+        Get
+            Return MoveCommand.Direction
+        End Get
+        Set(value As MOVEDIRECTION)
+            MoveCommand.Direction = value
+        End Set
+    End Property
+
+    Public Property Angle As Double Implements MoveCmd.Angle
+        Get
+            Return MoveCommand.Angle
+        End Get
+        Set(value As Double)
+            MoveCommand.Angle = value
+        End Set
+    End Property
 End Class

@@ -214,7 +214,7 @@ Partial Public Class ClsPPWrapper
             If Not _CCmd.IsLoadProbe Then
                 Return False
             End If
-            Dim _WCmd As New ClsCommandWrapper(_CCmd, Nothing)
+            Dim _WCmd As New ClsCommandWrapper(_CCmd)
             With _WCmd.WLoadProbe
                 ' Reads Me.PP.Probes instead of this class's Probes property, so the check does
                 ' not hide the dialog it is testing.
@@ -241,6 +241,7 @@ Partial Public Class ClsPPWrapper
         Dim _WCmd As ClsCommandWrapper = Nothing
         Try
             With WrappedCommands
+                .CommandIdDictionary?.TryGetValue(_ID.ToUpper, _WCmd)
             End With
         Catch ex As Exception
             Const ConstFunctionName As String = "FindFeatureByID"
@@ -272,7 +273,7 @@ Partial Public Class ClsPPWrapper
 
             Dim _CCmd As PCDLRN.Command = _Cmds.CurrentCommand
             Trace.WriteLine(ConstMethode & " Step 3")
-            Dim _WCmd As New ClsCommandWrapper(_CCmd, Nothing)
+            Dim _WCmd As New ClsCommandWrapper(_CCmd)
 
             Trace.WriteLine(ConstMethode & " Step 4 " & NameOf(_WCmd.IsLoadProbe) & ":" & _WCmd.IsLoadProbe)
             If Not _WCmd.IsLoadProbe Then
@@ -518,7 +519,7 @@ Partial Public Class ClsPPWrapper
             If _ProbesWrapper Is Nothing Then
                 _ProbesWrapper = New ClsProbesWrapper(Probes)
             End If
-            Return Nothing
+            Return _ProbesWrapper
         End Get
     End Property
 
@@ -570,7 +571,7 @@ Partial Public Class ClsPPWrapper
             If _MasterSlaveDlgWrapper Is Nothing Then
                 _MasterSlaveDlgWrapper = New ClsMasterSlaveDlgWrapper(MasterSlaveDlg)
             End If
-            Return Nothing
+            Return _MasterSlaveDlgWrapper
         End Get
     End Property
 
@@ -1177,7 +1178,7 @@ Partial Public Class ClsPPWrapper
 
             ' The view is created only for a successful read. After a failed first init,
             ' LCVWrappedCommands stays Nothing.
-            If WrappedCommands.ReadResult <> ClsReadResult.eEnt_ConstOK Then
+            If WrappedCommands.ReadResult <> ENUM_MESSPROGRAMME_EINLESEN.OK Then
                 Return False
             End If
             ' Created after the await, so it belongs to the thread the continuation runs on. To

@@ -586,7 +586,7 @@ Public Class ClsProbeWrapper
                 ' The probe file is saved only while ProbeFileHasChanges is True.
                 Me.Probes.SaveChanges()
                 Trace.WriteLine($"{StrMethName} - {NameOf(SaveChanges)}")
-                Dim aWCmd As New ClsCommandWrapper(Me.Cmds.CurrentCommand, Nothing)
+                Dim aWCmd As New ClsCommandWrapper(Me.Cmds.CurrentCommand)
                 If aWCmd.IsActiveTip Then
                     Me.Cmds.CurrentCommand.Remove()
                 End If
@@ -897,7 +897,7 @@ Public Class ClsProbeWrapper
             ' UpdateUILists runs after this and assigns IsPresentShankTipsToUpdate again. If
             ' any shank tip still needs an update, that setter turns the status back to
             ' PROBE_HAS_TIPS_TO_UPDATE, so DONE only stays when the shank list is empty.
-            Me.StatusShankTipsToUpdate = Common.CommonEnumerations.ENUM_PROBE_CALCSHANKTIP_STATUS.PROBE_UPDATE_DONE
+            Me.StatusShankTipsToUpdate = ENUM_PROBE_CALCSHANKTIP_STATUS.PROBE_UPDATE_DONE
             Me.UpdateUILists()
         Catch ex As Exception
             MessageBox.Show(ex.Message, StrMethName, MessageBoxButton.OK, MessageBoxImage.Warning)

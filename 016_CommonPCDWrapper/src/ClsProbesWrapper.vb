@@ -139,7 +139,7 @@ Public Class ClsProbesWrapper
                     .ProgressbarOne.Value = index
                     .AnyKindOfObject = wLoadProbe.FileName
                 End With
-                iProgress?.Report(aStatusBarProbeInfo)
+                iProgress?.Report(aStatusBarProgressOneInfo)
 
                 ' Sets where the next command is inserted. Only the branch below adds a
                 ' command.

@@ -36,7 +36,7 @@ Implements PCDLRN.ReportControl
             Me.WApplication = _WApplication
             ' Built once here, so Command always returns this same wrapper rather than rereading
             ' the control's command.
-            Me.WCommand = New ClsCommandWrapper(Me.ReportControl.Command, Nothing)
+            Me.WCommand = New ClsCommandWrapper(Me.ReportControl.Command)
             Me.WReportControls = _WReportControls
 
             Me.WLabelTemplateName = Me.ReportControl.LabelTemplateName

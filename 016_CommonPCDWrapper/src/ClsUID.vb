@@ -103,14 +103,14 @@ Public Class ClsUID
         Try
             If Not (Cmds Is Nothing) Then
                 Dim l_cmd As PCDLRN.Command = Cmds.FindByUniqueID(Hi, Lo)
-                Dim cw As New ClsCommandWrapper(l_cmd, Nothing)
+                Dim cw As New ClsCommandWrapper(l_cmd)
                 Dim l_uid As New ClsUID(l_cmd, Cmds)
                 If (l_cmd IsNot Nothing) Then
                     Dim l_PCDCmdUnderInvestigation As PCDLRN.Command = l_cmd
                     Dim bMatchFound As Boolean = False
                     For i As Integer = 1 To 10
                         l_PCDCmdUnderInvestigation.Next()
-                        cw = New ClsCommandWrapper(l_PCDCmdUnderInvestigation, Nothing)
+                        cw = New ClsCommandWrapper(l_PCDCmdUnderInvestigation)
                         If l_PCDCmdUnderInvestigation.IsDimension AndAlso String.Equals(l_PCDCmdUnderInvestigation.DimensionCommand.Feat1, IXVIVANFeatureID) Then
                             bMatchFound = True
                             Select Case cw.Type
@@ -118,7 +118,7 @@ Public Class ClsUID
                                     Dim ppCmd As PCDLRN.Command = cw.Command
                                     While Not cw.Type = PCDLRN.OBTYPE.ob_EndExtPoint
                                         ppCmd.Next()
-                                        cw = New ClsCommandWrapper(ppCmd, Nothing)
+                                        cw = New ClsCommandWrapper(ppCmd)
                                     End While
                                 Case Else
                                     ' do nothing here
@@ -134,7 +134,7 @@ Public Class ClsUID
                     If bMatchFound Then
                         ' The start is found again from the uid because l_cmd was moved
                         ' forward by the scan.
-                        Dim cwP1 As ClsCommandWrapper = New ClsCommandWrapper(l_uid.FindCommandFromUid, Nothing)
+                        Dim cwP1 As ClsCommandWrapper = New ClsCommandWrapper(l_uid.FindCommandFromUid)
                         Cmds.RemoveCommandRange(cwP1.Cmd, cw.Cmd)
                     Else
                         Throw New Exception(String.Format("IsSupportedCaseForDeletion = False"))
@@ -166,9 +166,9 @@ Public Class ClsUID
                 ' Found again from the uid because StartGroupCmd now points at the end
                 ' command.
                 Dim FirstCmd As PCDLRN.Command = GroupUid.FindCommandFromUid
-                Dim cwStartCmd As ClsCommandWrapper = New ClsCommandWrapper(FirstCmd, Nothing)
+                Dim cwStartCmd As ClsCommandWrapper = New ClsCommandWrapper(FirstCmd)
                 cwStartCmd.Uid.OpenGroup()
-                Dim cwEndCmd As ClsCommandWrapper = New ClsCommandWrapper(EndGroupCmd, Nothing)
+                Dim cwEndCmd As ClsCommandWrapper = New ClsCommandWrapper(EndGroupCmd)
                 Cmds.RemoveCommandRange(FirstCmd, EndGroupCmd)
             End If
         End If
@@ -233,10 +233,10 @@ Public Class ClsUID
             Dim l_StartGroupCmd As PCDLRN.Command = Cmds.FindByUniqueID(Hi, Lo)
             Dim l_CommandList As New List(Of ClsCommandWrapper)
             If (l_StartGroupCmd IsNot Nothing) Then
-                l_CommandList.Add(New ClsCommandWrapper(l_StartGroupCmd, Nothing))
+                l_CommandList.Add(New ClsCommandWrapper(l_StartGroupCmd))
                 l_StartGroupCmd.Prev()
                 If l_StartGroupCmd.Type = PCDLRN.OBTYPE.ob_SelectAlignment Then
-                    l_CommandList.Add(New ClsCommandWrapper(l_StartGroupCmd, Nothing))
+                    l_CommandList.Add(New ClsCommandWrapper(l_StartGroupCmd))
                 End If
             End If
             If (l_CommandList.Count > 0) Then

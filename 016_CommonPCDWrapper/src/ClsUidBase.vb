@@ -241,7 +241,6 @@ Public Class ClsUidBase
         Trace.WriteLine($"Switch arm environment _PP.CurrentArm from {_Pp.CurrentArm} to 2 (SlaveArm) for feature {ID}")
         _Pp.CurrentArm = 2
       ElseIf _CurrentCmd.BothArms AndAlso _Pp.CurrentArm <> 1 Then ' both arms - set to master
-        Stop
         Trace.WriteLine($"Switch arm environment _PP.CurrentArm from {_Pp.CurrentArm} to 1 (MasterArm) for feature {ID}")
         _Pp.CurrentArm = 1
       End If
@@ -284,7 +283,7 @@ Public Class ClsUidBase
         _Cmd.Prev()
         ' Looks at the preceding command only; the "FIDES:" prefix test is case-sensitive.
         If _Cmd.IsComment AndAlso _Cmd.CommentCommand.Comment.StartsWith("FIDES:") Then
-          _Result = New ClsCommandWrapper(_Cmd, Nothing)
+          _Result = New ClsCommandWrapper(_Cmd)
 
         End If
       End If
@@ -451,14 +450,14 @@ Public Class ClsUidBase
             Dim nIndex2 As Integer = Cmds.IndexOf(newCmd10)
             ' The higher index lies closer above the command, so that candidate wins.
             If (nIndex1 > nIndex2) Then
-              Return New ClsCommandWrapper(newCmd, Nothing)
+              Return New ClsCommandWrapper(newCmd)
             Else
-              Return New ClsCommandWrapper(newCmd10, Nothing)
+              Return New ClsCommandWrapper(newCmd10)
             End If
           ElseIf (Not newCmd Is Nothing) Then
-            Return New ClsCommandWrapper(newCmd, Nothing)
+            Return New ClsCommandWrapper(newCmd)
           ElseIf (Not newCmd10 Is Nothing) Then
-            Return New ClsCommandWrapper(newCmd10, Nothing)
+            Return New ClsCommandWrapper(newCmd10)
           End If
 
         End If

@@ -150,7 +150,7 @@ Public Class ClsVariableWrapper
             ' field is written directly, so only the CommandValue change is raised, not a
             ' WrappedCommand one.
             _CommandValue = value
-            _WrappedCommand = New ClsCommandWrapper(_CommandValue, Nothing)
+            _WrappedCommand = New ClsCommandWrapper(_CommandValue)
             OnPropertyChanged(NameOf(CommandValue))
         End Set
     End Property

@@ -95,7 +95,7 @@ Public Class ClsWrapperCADPolyLineOnSurface
       ' For example, _I = 3 gives "PL_3", and the point IDs become "PL_3_1", "PL_3_2" and so on.
       Me.ID = $"PL_{_I}"
       WCadPoints = New ClsWrapperCadPointsOnSurface(CadPoints, ID, _I)
-      For Each item In WCadPoints
+      For Each item As ClsWrapperCadPointOnSurface In WCadPoints
         MyBase.Add(item)
       Next
       ' Nothing when the resource is missing or is not a LocalizeCSV.

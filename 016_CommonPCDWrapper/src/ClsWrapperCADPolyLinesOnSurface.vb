@@ -280,7 +280,7 @@ Public Class ClsWrapperCADPolyLinesOnSurface
     ''' <param name="_Point">Main point for the simulated toolpath.</param>
     ''' <param name="_Vector">Main vector for the simulated toolpath.</param>
     ''' <param name="_Lenght">Half length of the simulated path (both directions).</param>
-    Public Function ExamineSectionForPlungedHoles(_Point As Point,
+    Public Function ExamineSectionForPlungedHoles(_Point As Math.SOLLETIX.Point,
                                                   _Vector As Vektor3,
                                                   _Lenght As Double) As Boolean
 
@@ -393,7 +393,7 @@ Public Class ClsWrapperCADPolyLinesOnSurface
     ''' </summary>
     ''' <param name="Point">A point on the reference line.</param>
     ''' <param name="vector">The direction of the reference line.</param>
-    Public Function ComputeD1DistanceAlongLine(Point As Point, vector As Vektor3) As Boolean
+    Public Function ComputeD1DistanceAlongLine(Point As Math.SOLLETIX.Point, vector As Vektor3) As Boolean
 
         Dim MethodeName As String = $"{ConstClassName} - {NameOf(ComputeD1DistanceAlongLine)}"
         Dim Result As Boolean = False
@@ -407,7 +407,7 @@ Public Class ClsWrapperCADPolyLinesOnSurface
                 ' D1 is the distance along the line from its point to the projection. For example,
                 ' with line point (0,0,0), vector (0,1,0) and point (3,-2,1), the projection is
                 ' (0,-2,0), giving 2. The offset points against the vector, so D1 becomes -2.
-                Dim d As Point = PointOnSurface.Point.ProjectToLine(coord) - coord.Point
+                Dim d As Math.SOLLETIX.Point = PointOnSurface.Point.ProjectToLine(coord) - coord.Point
                 PointOnSurface.D1 = d.Lenght
 
                 If (d.ToVector.Normalize.IstGegenläufig(coord.Vector, 0)) Then

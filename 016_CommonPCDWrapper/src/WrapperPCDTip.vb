@@ -400,7 +400,7 @@ Public Class WrapperPCDTip
                     Dim dX As Double
                     ' dX is the straight-line distance between the two nominal tip centres.
                     ' For example, (0,0,0) and (0,0,30) give dX = 30.
-                    dX = Math.Sqrt(Math.Pow(CalibratedTip.XYZ.X - .XYZ.X, 2) + Math.Pow(CalibratedTip.XYZ.Y - .XYZ.Y, 2) + Math.Pow(CalibratedTip.XYZ.Z - .XYZ.Z, 2))
+                    dX = System.Math.Sqrt(System.Math.Pow(CalibratedTip.XYZ.X - .XYZ.X, 2) + System.Math.Pow(CalibratedTip.XYZ.Y - .XYZ.Y, 2) + System.Math.Pow(CalibratedTip.XYZ.Z - .XYZ.Z, 2))
                     ' Applies the reference tip's nominal-minus-measured diameter to this tip.
                     ' It uses the reference's wrapper snapshot, not its live values. Example:
                     ' reference 4.0 nominal, 3.98 measured, gives 0.02; this tip 2.0 nominal

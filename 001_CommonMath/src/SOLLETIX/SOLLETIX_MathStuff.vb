@@ -189,6 +189,16 @@ Namespace SOLLETIX
         Public Function DotProduct(ByVal _Vector As Vektor3) As Double
             Return Me.I * _Vector.I + Me.J * _Vector.J + Me.K * _Vector.K
         End Function
+        ''' <summary>
+        ''' Plain cross product A x B in a new object, not normalized (Structures.Vektor3.Cross
+        ''' normalizes). Its length is |A|·|B|·sin of the angle between them.
+        ''' </summary>
+        Public Shared Function Cross(A As Vektor3, B As Vektor3) As Vektor3
+            Return New Vektor3(A.J * B.K - A.K * B.J, A.K * B.I - A.I * B.K, A.I * B.J - A.J * B.I)
+        End Function
+        Public Shared Function GetOrthoganalProjectedVectorToPlane(W As Vektor3, NV As Vektor3, Optional _NormalizeVector As Boolean = True) As Vektor3
+            Return Structures.Vektor3.GetOrthoganalProjectedVectorToPlane(W, NV, _NormalizeVector)
+        End Function
         ''' <summary>Skalarmultiplikation einer Einheitlosen Zahl mit einem Vektor</summary>
         Public Shared Operator *(ByVal D As Double, ByVal V As Vektor3) As Vektor3
             ' All operators return new instances and leave their operands unchanged.
@@ -287,7 +297,7 @@ Namespace SOLLETIX.Structures
                     ' + Y²).
                     If (Pow(.X, 2) + Pow(.Y, 2)) = 0 Then
                         Azw = 0.0
-                        Polw = PI
+                        Polw = If(.Z > 0, 0.0, PI)
                     Else
                         ' Acos only returns 0° to 180°, so for negative Y the angle is mirrored
                         ' into 180° to 360°.

@@ -66,9 +66,9 @@ Public NotInheritable Class DataProviderPcdVersions
 
             ' - setup bind to CollectionViewSource.
             Dim mySortedPCDVersionsSource As New CollectionViewSource With {.Source = myPcdVersions}
-            ' Sorting applies to the view only, by PCDDisplayName as text; the collection keeps
+            ' Sorting applies to the view only, by PcdDisplayName as text; the collection keeps
             ' its own order.
-            mySortedPCDVersionsSource.SortDescriptions.Add(New System.ComponentModel.SortDescription("PCDDisplayName", System.ComponentModel.ListSortDirection.Ascending))
+            mySortedPCDVersionsSource.SortDescriptions.Add(New System.ComponentModel.SortDescription("PcdDisplayName", System.ComponentModel.ListSortDirection.Ascending))
             mySortedPcdVersionsCollectionSource = mySortedPCDVersionsSource
         Catch ex As Exception
             MessageBox.Show(ex.Message, "DataProviderPCDVersions - GetSortedPCDVersions()", MessageBoxButton.OK, MessageBoxImage.Exclamation)

@@ -63,6 +63,7 @@ Namespace PcdmisSettingsWrapped
                     ClsPcdmisSettingsBase.userSettingsList?.Clear()
                     ClsPcdmisSettingsBase.systemSettingsList?.Clear()
                     ClsPcdmisSettingsBase.defaultSettingsList?.Clear()
+                    ClsPcdmisSettingsBase.licenseSettingsList?.Clear()
                 End If
 
                 '// Before calling the Setting Lists, be sure to fill the File Name

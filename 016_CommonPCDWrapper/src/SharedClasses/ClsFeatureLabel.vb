@@ -231,7 +231,7 @@ Public Class ClsFeatureLabel
 
             If objCmd IsNot Nothing Then
 
-                wcmd = New ClsCommandWrapper(objCmd, Nothing)
+                wcmd = New ClsCommandWrapper(objCmd)
                 MyUid = New ClsUID(CType(wcmd, PCDLRN.Command))
 
             Else

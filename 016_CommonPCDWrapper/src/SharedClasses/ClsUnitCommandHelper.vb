@@ -320,18 +320,18 @@ Public Class ClsAlignmentLabel
 
             Dim USTART_E As PCDLRN.Command = cmds.Item(Me.Label_Alignment_S)
             If USTART_E IsNot Nothing Then
-                WcmdLabel_S = New ClsCommandWrapper(USTART_E, Nothing)
+                WcmdLabel_S = New ClsCommandWrapper(USTART_E)
                 UidLabel_S = New ClsUID(WcmdLabel_S)
             End If
             Dim UEND_E As PCDLRN.Command = cmds.Item(Me.Label_Alignment_E)
             If UEND_E IsNot Nothing Then
-                WcmdLabel_E = New ClsCommandWrapper(UEND_E, Nothing)
+                WcmdLabel_E = New ClsCommandWrapper(UEND_E)
                 UidLabel_E = New ClsUID(WcmdLabel_E)
             End If
 
             Dim USTART As PCDLRN.Command = cmds.Item(Me.Label_Group)
             If USTART IsNot Nothing Then
-                WcmdStartGroup = New ClsCommandWrapper(USTART, Nothing)
+                WcmdStartGroup = New ClsCommandWrapper(USTART)
                 UidGroupStart = New ClsUID(WcmdStartGroup)
             End If
 
@@ -340,24 +340,24 @@ Public Class ClsAlignmentLabel
             ' Alignment_Name.
             Dim UEND As PCDLRN.Command = cmds.Item(Me.ID)
             If UEND IsNot Nothing Then
-                WcmdALGCommand = New ClsCommandWrapper(UEND, Nothing)
+                WcmdALGCommand = New ClsCommandWrapper(UEND)
                 UidLabel_ALGCommand = New ClsUID(WcmdALGCommand)
             End If
 
             Dim UDONE As PCDLRN.Command = cmds.Item(Me.Label_Done)
             If UDONE IsNot Nothing Then
-                WcmdALGDone = New ClsCommandWrapper(UDONE, Nothing)
-                UidLabel_ALG_AllDone = New ClsUID(WcmdALGDone)
+                WcmdALGDone = New ClsCommandWrapper(UDONE)
+                UidLabel_ALG_Done = New ClsUID(WcmdALGDone)
             End If
             Dim UALLDONE As PCDLRN.Command = cmds.Item(Me.Label_AllDone)
             If UALLDONE IsNot Nothing Then
-                WcmdALGAllDone = New ClsCommandWrapper(UALLDONE, Nothing)
-                UidLabel_ALG_Done = New ClsUID(WcmdALGAllDone)
+                WcmdALGAllDone = New ClsCommandWrapper(UALLDONE)
+                UidLabel_ALG_AllDone = New ClsUID(WcmdALGAllDone)
             End If
 
             Dim UHRPS As PCDLRN.Command = cmds.Item(Me.Label_HRPS)
             If UHRPS IsNot Nothing Then
-                WcmdALGHrps = New ClsCommandWrapper(UHRPS, Nothing)
+                WcmdALGHrps = New ClsCommandWrapper(UHRPS)
                 UidLabel_ALG_Hrps = New ClsUID(WcmdALGHrps)
             End If
             ReadFromMeasurementRoutine = True

@@ -59,7 +59,8 @@ Namespace AvalonDock.ViewModel
                             'Example of how to access the mParent exposed properties
                             mParent.IsBusy = True
 
-                            Debugger.Break()
+                            Dim fileName As String = IO.Path.Combine(mParent.DirAppData, ConstLayoutFileName)
+                            Messaging.WeakReferenceMessenger.Default.Send(Of Messages.LayoutResetMessage)(New Messages.LayoutResetMessage(fileName))
                         Catch exp As Exception
                             MessageBox.Show(exp.Message, errTitle, MessageBoxButton.OK, MessageBoxImage.Warning)
                         Finally
@@ -122,8 +123,6 @@ Namespace AvalonDock.ViewModel
                                 ' The layout XML is written as text with IO.File.WriteAllText, and
                                 ' the file is replaced if it exists.
                                 SaveDockingManagerLayout(mLayoutRequestMessage.LayoutXmlString, fileName)
-
-                                Debugger.Break()
                             End If
                             dlgSave = Nothing
                         Catch exp As Exception
@@ -249,8 +248,6 @@ Namespace AvalonDock.ViewModel
                             ' file name is passed as String.Empty.
                             Dim mLayoutLoadMessage = New Messages.LayoutLoadMessage(current_layout, String.Empty)
                             Messaging.WeakReferenceMessenger.Default.Send(Of Messages.LayoutLoadMessage)(mLayoutLoadMessage)
-
-                            Debugger.Break()
 
                         Catch
                             ' Rethrows to the command's caller; the Finally still clears IsBusy.

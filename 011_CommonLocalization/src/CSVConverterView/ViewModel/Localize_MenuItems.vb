@@ -361,7 +361,7 @@ Namespace CSVConverterView.ViewModel
 
         Public ReadOnly Property ExportToIXVIVANIpp_Header As String
             Get
-                Return ResourceCSVConverter.MenuItem_ExportToIXVIVANIpp_Header
+                Return ResourceCSVConverter.MenuItem_ExportToBMWIpp_Header
             End Get
         End Property
 

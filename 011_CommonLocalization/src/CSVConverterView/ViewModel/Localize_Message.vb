@@ -437,12 +437,12 @@ Public Class Localize_Message
     ''' </summary>
     Public ReadOnly Property Messagbox_SuccessfullyExportedToIXVIVANIpp_Message As String
         Get
-            Return Common.Localization.CSVKonverter.Resources.ResourceCSVConverter.Messagbox_SuccessfullyExportedToIXVIVANIpp_Message
+            Return Common.Localization.CSVKonverter.Resources.ResourceCSVConverter.Messagbox_SuccessfullyExportedToBMWIpp_Message
         End Get
     End Property
     Public ReadOnly Property Messagbox_SuccessfullyExportedToIXVIVANIpp_Caption As String
         Get
-            Return Common.Localization.CSVKonverter.Resources.ResourceCSVConverter.Messagbox_SuccessfullyExportedToIXVIVANIpp_Caption
+            Return Common.Localization.CSVKonverter.Resources.ResourceCSVConverter.Messagbox_SuccessfullyExportedToBMWIpp_Caption
         End Get
     End Property
     ''' <summary>

@@ -43,41 +43,41 @@ Namespace CSVConverterView.ViewModel
                     ' These keys carry the prefix Localize_TaskDialog_ExportXYZ, unlike the
                     ' TaskDialog_ prefix of the other dialogs; the constructor reads members with
                     ' the same prefix, so both must stay in step.
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.MainInstruction", "Die XYZ Dateien wurden erstellt")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.Content", "Möchten Sie den XYZ Ordner öffen?")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.ExpandedInfo", "Der Ordner mit den XYZ Dateien kann auf Wunsch geöffnet werden.")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.CommandButtonFirst", "XYZ Ordner öffen")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_MainInstruction", "Die XYZ Dateien wurden erstellt")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_Content", "Möchten Sie den XYZ Ordner öffen?")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_ExpandedInfo", "Der Ordner mit den XYZ Dateien kann auf Wunsch geöffnet werden.")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_CommandButtonFirst", "XYZ Ordner öffen")
 
                     ' The last four texts repeat those of the other dialogs but are kept as
                     ' separate keys for each dialog.
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.VerificationText", "Nicht mehr anzeigen")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.ShowDetails", "Zeige Details")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.HideDetails", "Verberge Details")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.FooterText", "Weitere Informationen")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_VerificationText", "Nicht mehr anzeigen")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_ShowDetails", "Zeige Details")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_HideDetails", "Verberge Details")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_FooterText", "Weitere Informationen")
 
                 Case "gb"
 
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.MainInstruction", "The XYZ files have been created")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.Content", "Do you want to open the XYZ folder?")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.ExpandedInfo", "The folder with the XYZ files can be opened if desired.")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.CommandButtonFirst", "Open XYZ folder")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_MainInstruction", "The XYZ files have been created")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_Content", "Do you want to open the XYZ folder?")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_ExpandedInfo", "The folder with the XYZ files can be opened if desired.")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_CommandButtonFirst", "Open XYZ folder")
 
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.VerificationText", "Do not show me again")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.ShowDetails", "Show details")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.HideDetails", "Hide details")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.FooterText", "Further information")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_VerificationText", "Do not show me again")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_ShowDetails", "Show details")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_HideDetails", "Hide details")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_FooterText", "Further information")
 
                 Case "cz"
 
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.MainInstruction", "Soubory XYZ byly vytvořeny")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.Content", "Chcete otevřít složku XYZ?")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.ExpandedInfo", "Složku se soubory XYZ lze v případě potřeby otevřít.")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.CommandButtonFirst", "Otevřete složku XYZ")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_MainInstruction", "Soubory XYZ byly vytvořeny")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_Content", "Chcete otevřít složku XYZ?")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_ExpandedInfo", "Složku se soubory XYZ lze v případě potřeby otevřít.")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_CommandButtonFirst", "Otevřete složku XYZ")
 
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.VerificationText", "Již nezobrazovat")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.ShowDetails", "Zobrazit detaily")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.HideDetails", "Skrýt detaily")
-                    writer.AddResource("Localize_TaskDialog_ExportXYZ.FooterText", "Další informace")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_VerificationText", "Již nezobrazovat")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_ShowDetails", "Zobrazit detaily")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_HideDetails", "Skrýt detaily")
+                    writer.AddResource("Localize_TaskDialog_ExportXYZ_FooterText", "Další informace")
 
             End Select
 

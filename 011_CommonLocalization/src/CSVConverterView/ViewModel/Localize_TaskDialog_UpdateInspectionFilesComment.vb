@@ -40,43 +40,43 @@ Namespace CSVConverterView.ViewModel
                 Case "de"
 
                     ' Each key must match the ResourceCSVConverter member the constructor reads,
-                    ' with the dot in the key standing where the member name has an underscore.
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.MainInstruction", "Eingebettete Prüfplan-Dateien aktualisieren")
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.Content", "Möchten Sie die eingebetteten Prüfplan-Dateien im Messprogramm aktualisieren?")
+                    ' underscore for underscore.
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_MainInstruction", "Eingebettete Prüfplan-Dateien aktualisieren")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_Content", "Möchten Sie die eingebetteten Prüfplan-Dateien im Messprogramm aktualisieren?")
                     ' Long texts are split with & only for line length; the joining space sits at
                     ' the end of the left piece and must stay there.
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.ExpandedInfo", "Die ausgewählten und die eingebetteten Prüfplan-Dateien sind unterschiedlich. Der Kommentar " & "mit den eingebetteten Prüfplan-Dateien kann auf Wunsch aktualisiert werden.")
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.CommandButtonFirst", "Prüfplan-Dateien akualisieren")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_ExpandedInfo", "Die ausgewählten und die eingebetteten Prüfplan-Dateien sind unterschiedlich. Der Kommentar " & "mit den eingebetteten Prüfplan-Dateien kann auf Wunsch aktualisiert werden.")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_CommandButtonFirst", "Prüfplan-Dateien akualisieren")
 
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.VerificationText", "Nicht mehr anzeigen")
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.ShowDetails", "Zeige Details")
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.HideDetails", "Verberge Details")
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.FooterText", "Weitere Informationen")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_VerificationText", "Nicht mehr anzeigen")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_ShowDetails", "Zeige Details")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_HideDetails", "Verberge Details")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_FooterText", "Weitere Informationen")
 
                 ' The English set uses the code "gb"; a caller passing "en" gets no keys.
                 Case "gb"
 
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.MainInstruction", "Update the emdedded inspection files")
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.Content", "Do you want update the embedded inspection files in the measurement routine?")
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.ExpandedInfo", "The selected and the embedded inspection files are different. The comment with " & "the embedded inspection files can be updated if desired.")
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.CommandButtonFirst", "Update inspection files")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_MainInstruction", "Update the emdedded inspection files")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_Content", "Do you want update the embedded inspection files in the measurement routine?")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_ExpandedInfo", "The selected and the embedded inspection files are different. The comment with " & "the embedded inspection files can be updated if desired.")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_CommandButtonFirst", "Update inspection files")
 
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.VerificationText", "Do not show me again")
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.ShowDetails", "Show details")
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.HideDetails", "Hide details")
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.FooterText", "Further information")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_VerificationText", "Do not show me again")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_ShowDetails", "Show details")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_HideDetails", "Hide details")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_FooterText", "Further information")
 
                 Case "cz"
 
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.MainInstruction", "Aktualizace vložených kontrolních souborů")
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.Content", "Chcete aktualizovat vložené kontrolní soubory v měřicím programu?")
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.ExpandedInfo", "Vybrané a vložené kontrolní soubory se liší. Komentář s vloženými kontrolními " & "soubory lze v případě potřeby aktualizovat.")
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.CommandButtonFirst", "Aktualizovat kontrolní soubory")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_MainInstruction", "Aktualizace vložených kontrolních souborů")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_Content", "Chcete aktualizovat vložené kontrolní soubory v měřicím programu?")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_ExpandedInfo", "Vybrané a vložené kontrolní soubory se liší. Komentář s vloženými kontrolními " & "soubory lze v případě potřeby aktualizovat.")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_CommandButtonFirst", "Aktualizovat kontrolní soubory")
 
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.VerificationText", "Již nezobrazovat")
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.ShowDetails", "Zobrazit detaily")
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.HideDetails", "Skrýt detaily")
-                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment.FooterText", "Další informace")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_VerificationText", "Již nezobrazovat")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_ShowDetails", "Zobrazit detaily")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_HideDetails", "Skrýt detaily")
+                    writer.AddResource("TaskDialog_UpdateInspectionFilesComment_FooterText", "Další informace")
 
             End Select
 

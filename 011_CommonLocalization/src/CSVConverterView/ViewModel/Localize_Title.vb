@@ -128,7 +128,7 @@ Namespace CSVConverterView.ViewModel
         ''' </summary>
         Public ReadOnly Property SaveAsDialog_IXVIVANIppDatei_Title As String
             Get
-                Return ResourceCSVConverter.SaveAsDialog_IXVIVANIppDatei_Title
+                Return ResourceCSVConverter.SaveAsDialog_BMWIppDatei_Title
             End Get
         End Property
 
@@ -140,7 +140,7 @@ Namespace CSVConverterView.ViewModel
         ''' </summary>
         Public ReadOnly Property SaveAsDialog_IXVIVANIppDatei_Filter As String
             Get
-                Return ResourceCSVConverter.SaveAsDialog_IXVIVANIppDatei_Filter
+                Return ResourceCSVConverter.SaveAsDialog_BMWIppDatei_Filter
             End Get
         End Property
 
@@ -158,13 +158,13 @@ Namespace CSVConverterView.ViewModel
 
         Public ReadOnly Property SaveAsDialog_IXVIVANIppDMSDatei_Title As String
             Get
-                Return ResourceCSVConverter.SaveAsDialog_IXVIVANIppDMSDatei_Title
+                Return ResourceCSVConverter.SaveAsDialog_BMWIppDMSDatei_Title
             End Get
         End Property
 
         Public ReadOnly Property SaveAsDialog_IXVIVANIppDMSDatei_Filter As String
             Get
-                Return ResourceCSVConverter.SaveAsDialog_IXVIVANIppDMSDatei_Filter
+                Return ResourceCSVConverter.SaveAsDialog_BMWIppDMSDatei_Filter
             End Get
         End Property
 

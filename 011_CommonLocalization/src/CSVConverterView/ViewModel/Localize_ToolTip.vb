@@ -628,7 +628,7 @@ Public Class Localize_ToolTip
 
     Public ReadOnly Property ExportToIXVIVANIpp As String
         Get
-            Return CSVKonverter.Resources.ResourceCSVConverter.ExportToIXVIVANIpp_ToolTip
+            Return CSVKonverter.Resources.ResourceCSVConverter.ExportToBMWIpp_ToolTip
         End Get
     End Property
 
