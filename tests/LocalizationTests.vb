@@ -63,18 +63,18 @@ Public Class LocalizationTests
             AddressOf Localize_TaskDialog_UpdateInspectionFilesComment.CreateInstance,
             AddressOf Localize_TaskDialog_ExportXYZ.CreateInstance}
         For Each create In writers
-            For Each lang In {"de", "en"}
-                Dim sw As New StringWriter()
-                Dim w As New ResXResourceWriter(sw)
-                Assert.True(create(w, lang))
-                w.Generate()
-                Dim n = 0
-                For Each e As DictionaryEntry In New ResXResourceReader(New StringReader(sw.ToString()))
-                    Assert.Equal(ResourceCSVConverter.ResourceManager.GetString(CStr(e.Key)), e.Value)
-                    n += 1
-                Next
-                Assert.Equal(If(lang = "de", 8, 0), n)
+            Dim sw As New StringWriter()
+            Assert.True(create(New ResXResourceWriter(sw), "en"))
+            Assert.Equal("", sw.ToString())
+            Dim w As New ResXResourceWriter(sw)
+            Assert.True(create(w, "de"))
+            w.Generate()
+            Dim n = 0
+            For Each e As DictionaryEntry In New ResXResourceReader(New StringReader(sw.ToString()))
+                Assert.Equal(ResourceCSVConverter.ResourceManager.GetString(CStr(e.Key)), e.Value)
+                n += 1
             Next
+            Assert.Equal(8, n)
         Next
     End Sub
 

@@ -43,7 +43,7 @@ Public Class ClsLicenceInformationView
 
             Dim _imgsc As ImageSourceConverter = New ImageSourceConverter()
             ' TryCast leaves IconSource Nothing if the converted value is not an ImageSource.
-            Me.IconSource = TryCast(_imgsc.ConvertFromInvariantString("pack://application:,,/Images/Lizenz.png"), ImageSource)
+            Me.IconSource = TryCast(_imgsc.ConvertFromInvariantString("pack://application:,,,/Images/Lizenz.png"), ImageSource)
 
             Me.Title = _PaneTitle
 

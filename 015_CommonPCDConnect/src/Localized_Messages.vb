@@ -134,7 +134,7 @@ Public Class Localized_Messages
     ''' </summary>
     Public Shared ReadOnly Property PCDIs32Bit_ClientIs64Bit As String
         Get
-            Return Common.PCDConnect.PCDConnectResource.ResourcePCDConnect.msgPCDMISIsNotConnected_PCDIs32Bit_PRTIs64Bit
+            Return Common.PCDConnect.PCDConnectResource.ResourcePCDConnect.msgPCDMISCannotConnect_PCDIs32Bit_PRTIs64Bit
         End Get
     End Property
 

@@ -3,6 +3,7 @@
 ''' Simuliert wichtige Eigenschaften eines PCDMIS Commands
 ''' </summary>
 Public Class MockCommand
+    Implements ICommand
     ''' <summary>
     ''' Every constructor sets this. The parameterless one generates "CMD_" plus the first 8
     ''' characters of a new GUID, e.g. "CMD_3f2a9c1b". The (id, type) overload takes the
@@ -53,7 +54,7 @@ Public Class MockCommand
     ''' <summary>
     ''' Eindeutige Command ID
     ''' </summary>
-    Public ReadOnly Property ID() As String
+    Public ReadOnly Property ID() As String Implements ICommand.ID
         Get
             Return _id
         End Get
@@ -65,6 +66,15 @@ Public Class MockCommand
     Public ReadOnly Property Type() As PCDLRN.OBTYPE
         Get
             Return _type
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The type as numeric OBTYPE text, as PCDCommandWrapper.Type gives it.
+    ''' </summary>
+    Private ReadOnly Property ICommand_Type() As String Implements ICommand.Type
+        Get
+            Return CStr(CInt(_type))
         End Get
     End Property
 
@@ -98,7 +108,7 @@ Public Class MockCommand
     ''' <summary>
     ''' Ist es ein Kommentar?
     ''' </summary>
-    Public Property IsComment() As Boolean
+    Public Property IsComment() As Boolean Implements ICommand.IsComment
         Get
             Return _IsComment
         End Get
@@ -110,7 +120,7 @@ Public Class MockCommand
     ''' <summary>
     ''' Ist es ein Feature (Measurement)?
     ''' </summary>
-    Public Property IsFeature() As Boolean
+    Public Property IsFeature() As Boolean Implements ICommand.IsFeature
         Get
             Return _IsFeature
         End Get
@@ -122,7 +132,7 @@ Public Class MockCommand
     ''' <summary>
     ''' Ist es ein Alignment?
     ''' </summary>
-    Public Property IsAlignment() As Boolean
+    Public Property IsAlignment() As Boolean Implements ICommand.IsAlignment
         Get
             Return _IsAlignment
         End Get
@@ -134,7 +144,7 @@ Public Class MockCommand
     ''' <summary>
     ''' Kommentar-Text (falls IsComment = True)
     ''' </summary>
-    Public Property Comment() As String
+    Public Property Comment() As String Implements ICommand.Comment
         Get
             Return _comment
         End Get

@@ -3,7 +3,7 @@
 ''' Simuliert eine PCDMIS Command Collection
 ''' </summary>
 Public Class MockCommandCollection
-    Implements IEnumerable(Of MockCommand)
+    Implements IEnumerable(Of MockCommand), ICommandCollection
 
     ''' <summary>
     ''' List order is program order. Add and Insert always create new instances, so the same
@@ -15,7 +15,7 @@ Public Class MockCommandCollection
     ''' <summary>
     ''' Anzahl der Commands
     ''' </summary>
-    Public ReadOnly Property Count() As Integer
+    Public ReadOnly Property Count() As Integer Implements ICommandCollection.Count
         Get
             Return _commands.Count
         End Get
@@ -68,6 +68,18 @@ Public Class MockCommandCollection
             _commands.Remove(command)
         End If
     End Sub
+
+    Private Function ICommandCollection_Add(commandType As String) As ICommand Implements ICommandCollection.Add
+        Return Add(commandType)
+    End Function
+
+    Private Sub ICommandCollection_Remove(command As ICommand) Implements ICommandCollection.Remove
+        Remove(TryCast(command, MockCommand))
+    End Sub
+
+    Private Function ICommandCollection_GetEnumerator() As IEnumerator(Of ICommand) Implements IEnumerable(Of ICommand).GetEnumerator
+        Return GetEnumerator()
+    End Function
 
     ''' <summary>
     ''' Alle Commands löschen

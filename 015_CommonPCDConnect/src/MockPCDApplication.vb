@@ -8,7 +8,7 @@ Imports PCDLRN
 ''' Does not connect to real PC-DMIS - simulates the PC-DMIS application interface.
 ''' </summary>
 Public Class MockPCDApplication
-    Implements PCDLRN.IApplication
+    Implements PCDLRN.IApplication, IPCDApplication
 
 
 #Region "Fields"
@@ -59,7 +59,7 @@ Public Class MockPCDApplication
 
 #Region "Version Properties Implementation"
 
-    Public ReadOnly Property VersionString As String Implements PCDLRN.IApplication.VersionString
+    Public ReadOnly Property VersionString As String Implements PCDLRN.IApplication.VersionString, IPCDApplication.Version
         Get
             Return _versionString
         End Get
@@ -783,7 +783,7 @@ Public Class MockPCDApplication
     ''' empty string. Only Connect or the Visible setter brings it back once the version string is
     ''' non-empty.
     ''' </summary>
-    Public ReadOnly Property IsRunning As Boolean
+    Public ReadOnly Property IsRunning As Boolean Implements IPCDApplication.IsRunning
         Get
             ' Application is considered currently running if visible AND version string is set
             Return _visible AndAlso Not String.IsNullOrEmpty(_versionString)
@@ -794,7 +794,7 @@ Public Class MockPCDApplication
     ''' Only visibility changes here. Connect returns True even when IsRunning stays False because
     ''' the version string is empty.
     ''' </summary>
-    Public Function Connect() As Boolean
+    Public Function Connect() As Boolean Implements IPCDApplication.Connect
         ' Fake connection - mark as visible and ready
         _visible = True
         ' Version string should already be set by SetVersion before calling Connect
@@ -805,11 +805,37 @@ Public Class MockPCDApplication
     ''' Only the visibility flag and the active program are reset. The part program collection and
     ''' UserExit keep their contents.
     ''' </summary>
-    Public Sub Disconnect()
+    Public Sub Disconnect() Implements IPCDApplication.Disconnect
         ' Fake disconnection - mark as not visible
         _visible = False
         ' Clear active part program
         _activePartProgram = Nothing
+    End Sub
+
+    Private ReadOnly Property IPCDApplication_ActivePartProgram As IPartProgram Implements IPCDApplication.ActivePartProgram
+        Get
+            Return _partPrograms.Active
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Opens (or re-activates) the program in MockPartProgramsCollection and raises
+    ''' PartProgramOpenedCustom.
+    ''' </summary>
+    Public Function OpenPartProgram(filePath As String) As IPartProgram Implements IPCDApplication.OpenPartProgram
+        Dim pp As MockPartProgram = _partPrograms.Open(filePath)
+        RaiseEvent PartProgramOpenedCustom(Me, pp)
+        Return pp
+    End Function
+
+    ''' <summary>
+    ''' Closes the active program, if any, and raises PartProgramClosedCustom.
+    ''' </summary>
+    Public Sub ClosePartProgram() Implements IPCDApplication.ClosePartProgram
+        Dim pp As MockPartProgram = _partPrograms.Active
+        If pp Is Nothing Then Return
+        _partPrograms.Close(pp)
+        RaiseEvent PartProgramClosedCustom(Me, pp)
     End Sub
 
 #End Region
@@ -820,22 +846,22 @@ Public Class MockPCDApplication
     ''' <summary>
     ''' Raised when a status message is received from PC-DMIS.
     ''' </summary>
-    Public Event StatusMessageReceived As EventHandler(Of String)
+    Public Event StatusMessageReceived As EventHandler(Of String) Implements IPCDApplication.StatusMessageReceived
 
     ''' <summary>
     ''' Raised when a part program is opened in PC-DMIS.
     ''' </summary>
-    Public Event PartProgramOpenedCustom As EventHandler(Of IPartProgram)
+    Public Event PartProgramOpenedCustom As EventHandler(Of IPartProgram) Implements IPCDApplication.PartProgramOpened
 
     ''' <summary>
     ''' Raised when a part program is closed in PC-DMIS.
     ''' </summary>
-    Public Event PartProgramClosedCustom As EventHandler(Of IPartProgram)
+    Public Event PartProgramClosedCustom As EventHandler(Of IPartProgram) Implements IPCDApplication.PartProgramClosed
 
     ''' <summary>
     ''' Raised when the PC-DMIS application is closing.
     ''' </summary>
-    Public Event ApplicationClosingCustom As EventHandler(Of ApplicationClosingEventArgs)
+    Public Event ApplicationClosingCustom As EventHandler(Of ApplicationClosingEventArgs) Implements IPCDApplication.ApplicationClosing
 
     ''' <summary>
     ''' Simulates a status message being received (for testing).

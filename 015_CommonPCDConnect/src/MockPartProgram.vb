@@ -84,6 +84,12 @@ Public Class MockPartProgram
         End Get
     End Property
 
+    Private ReadOnly Property IPartProgram_Commands As ICommandCollection Implements IPartProgram.Commands
+        Get
+            Return _commands
+        End Get
+    End Property
+
     ''' <summary>
     ''' Speichert das Part Program
     ''' </summary>

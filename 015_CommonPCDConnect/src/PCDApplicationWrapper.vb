@@ -8,7 +8,7 @@ Imports PCDLRN
 ''' Nothing.
 ''' </summary>
 Public Class PCDApplicationWrapper
-    Implements IApplication, IDisposable
+    Implements IApplication, IDisposable, IPCDApplication
 
     ''' <summary>
     ''' Nothing means disconnected. Every member checks for that, so the field may be Nothing at
@@ -36,7 +36,7 @@ Public Class PCDApplicationWrapper
     ''' it held before, and False comes back even when an earlier connection is still in place.
     ''' A reference already held is overwritten without ReleaseComObject being called on it.
     ''' </summary>
-    Public Function ConnectToPCDMIS() As Boolean
+    Public Function ConnectToPCDMIS() As Boolean Implements IPCDApplication.Connect
         Try
             _pcdApplication = TryCast(GetObject("", "PCDLRN.Application"), Application)
             If _pcdApplication Is Nothing Then
@@ -53,22 +53,68 @@ Public Class PCDApplicationWrapper
         End Try
     End Function
 
-    Public Sub DisconnectFromPCDMIS()
+    Public Sub DisconnectFromPCDMIS() Implements IPCDApplication.Disconnect
         Try
             If _pcdApplication IsNot Nothing Then
                 ' ReleaseComObject lowers the count on the runtime callable wrapper. Once that
                 ' count reaches zero, every holder of the same wrapper can no longer use it,
                 ' and that includes a caller that passed the object to New(pcdApp).
-                Runtime.InteropServices.Marshal.ReleaseComObject(_pcdApplication)
+                ' A managed object (not a COM object) is not released, only dropped.
+                If Runtime.InteropServices.Marshal.IsComObject(_pcdApplication) Then Runtime.InteropServices.Marshal.ReleaseComObject(_pcdApplication)
                 ' The field is cleared only after the release succeeds. If ReleaseComObject
-                ' throws, for example because the object is not a COM object, the field keeps
-                ' its value and the wrapper stays connected.
+                ' throws, the field keeps its value and the wrapper stays connected.
                 _pcdApplication = Nothing
             End If
         Catch ex As Exception
             Trace.WriteLine($"PCDApplicationWrapper.DisconnectFromPCDMIS failed: {ex.Message}")
         End Try
     End Sub
+
+#Region "IPCDApplication"
+
+    Public Event StatusMessageReceived As EventHandler(Of String) Implements IPCDApplication.StatusMessageReceived
+    Public Event PartProgramOpened As EventHandler(Of IPartProgram) Implements IPCDApplication.PartProgramOpened
+    Public Event PartProgramClosed As EventHandler(Of IPartProgram) Implements IPCDApplication.PartProgramClosed
+    Public Event ApplicationClosing As EventHandler(Of ApplicationClosingEventArgs) Implements IPCDApplication.ApplicationClosing
+
+    ''' <summary>
+    ''' True while an application is held.
+    ''' </summary>
+    Public ReadOnly Property IsRunning As Boolean Implements IPCDApplication.IsRunning
+        Get
+            Return _pcdApplication IsNot Nothing
+        End Get
+    End Property
+
+    Private ReadOnly Property IPCDApplication_ActivePartProgram As IPartProgram Implements IPCDApplication.ActivePartProgram
+        Get
+            Dim pp = ActivePartProgram
+            Return If(pp Is Nothing, Nothing, New PCDPartProgramWrapper(pp))
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Opens the routine in the held application; Nothing while disconnected.
+    ''' </summary>
+    Public Function OpenPartProgram(filePath As String) As IPartProgram Implements IPCDApplication.OpenPartProgram
+        Dim pp = PartPrograms?.Open(filePath, String.Empty)
+        If pp Is Nothing Then Return Nothing
+        Dim result = New PCDPartProgramWrapper(pp)
+        RaiseEvent PartProgramOpened(Me, result)
+        Return result
+    End Function
+
+    ''' <summary>
+    ''' Closes the active part program, if any.
+    ''' </summary>
+    Public Sub ClosePartProgram() Implements IPCDApplication.ClosePartProgram
+        Dim pp = ActivePartProgram
+        If pp Is Nothing Then Return
+        pp.Close()
+        RaiseEvent PartProgramClosed(Me, New PCDPartProgramWrapper(pp))
+    End Sub
+
+#End Region
 
 #Region "IApplication Properties"
 
@@ -280,7 +326,7 @@ Public Class PCDApplicationWrapper
         End Get
     End Property
 
-    Public ReadOnly Property VersionString As String Implements IApplication.VersionString
+    Public ReadOnly Property VersionString As String Implements IApplication.VersionString, IPCDApplication.Version
         Get
             ' Only this getter and the other getters wrapped in Try swallow exceptions raised
             ' by the application. A failed call yields String.Empty, while a disconnected

@@ -90,7 +90,7 @@ Public Class PCDCommandCollectionWrapper
     ''' <summary>
     ''' Adds a new command to the collection.
     ''' </summary>
-    ''' <param name="commandType">The numeric command type (OBTYPE) as text.</param>
+    ''' <param name="commandType">The command type as a name or as numeric OBTYPE text.</param>
     ''' <returns>The newly created ICommand.</returns>
     Public Function Add(commandType As String) As ICommand Implements ICommandCollection.Add
         If _disposed Then
@@ -103,11 +103,11 @@ Public Class PCDCommandCollectionWrapper
 
         Dim result As ICommand
 
-        ' commandType must be numeric text. CInt rounds, so "12.6" becomes 13. Non-numeric text
+        ' commandType is a name known to CommandTypeMapper or numeric text. Anything else
         ' throws here and is traced and rethrown.
         Try
             ' Direct COM call
-            Dim pcdCommand = _commands?.Add(CType(CInt(commandType), PCDLRN.OBTYPE), True)
+            Dim pcdCommand = _commands?.Add(CommandTypeMapper.StringToOBTYPE(commandType), True)
             If pcdCommand IsNot Nothing Then
                 result = New PCDCommandWrapper(pcdCommand)
             Else

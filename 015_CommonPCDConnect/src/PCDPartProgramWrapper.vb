@@ -64,7 +64,7 @@ Public Class PCDPartProgramWrapper
     ''' <summary>
     ''' Gets the command collection for this part program.
     ''' </summary>
-    Public ReadOnly Property Commands As ICommandCollection
+    Public ReadOnly Property Commands As ICommandCollection Implements IPartProgram.Commands
         Get
             If _disposed Then Return Nothing
 

@@ -198,9 +198,9 @@ Public Class IPDFile
                                 oDefAutoSquareSlot.Slot_MinMax_Type = CInt(lTxt(5 + iTR6000)) + 1
                         End Select
                     Case "THEOBF_TYPE"
-                        ' Applied only when column 5 reads exactly "1"; otherwise the line is
-                        ' ignored for every feature.
-                        If lTxt(5) = "1" Then
+                        ' Applied only when the value column (column 5, or 6 after VERSION 2) reads
+                        ' exactly "1"; otherwise the line is ignored for every feature.
+                        If lTxt(5 + iTR6000) = "1" Then
                             Select Case sActAutoFeature
                                 Case "AUTO_CYLINDER"
                                     oDefAutoCylinder.TheoBF_Type = CInt(lTxt(5 + iTR6000)) + 1
@@ -294,7 +294,7 @@ Public Class IPDFile
                             Case "AUTO_VECTOR_FEATURE"
                                 oDefAutoVectorPoint.F_AutoMove = CDbl(lTxt(5 + iTR6000))
                             Case "AUTO_POLYGON"
-                                oDefAutoPolygon.F_AutoMove = CInt(lTxt(5 + iTR6000))
+                                oDefAutoPolygon.F_AutoMove = CDbl(lTxt(5 + iTR6000))
                         End Select
                     Case "READPOS_TYPE"
                         Select Case sActAutoFeature
@@ -435,7 +435,7 @@ Public Class IPDFile
                         ElseIf lTxt(1) = "2=1" Then
                             Select Case sActAutoFeature
                                 Case "AUTO_EDGE_FEATURE"
-                                    oDefAutoEdge.EdgeThickness_type = CInt(lTxt(5 + iTR6000))
+                                    oDefAutoEdge.EdgeThickness_type = CInt(lTxt(5 + iTR6000)) + 1
                                 Case "AUTO_ROUND_SLOT"
                                     oDefAutoRoundSlot.Thickness_Type = CInt(lTxt(5 + iTR6000)) + 1
                             End Select
@@ -467,7 +467,7 @@ Public Class IPDFile
                                 Case "AUTO_VECTOR_FEATURE"
                                     oDefAutoVectorPoint.F_Thickness = CDbl(lTxt(5 + iTR6000))
                                 Case "AUTO_POLYGON"
-                                    oDefAutoPolygon.F_Thickness = CInt(lTxt(5 + iTR6000))
+                                    oDefAutoPolygon.F_Thickness = CDbl(lTxt(5 + iTR6000))
                             End Select
                         ElseIf lTxt(1) = "2=1" Then
                             Select Case sActAutoFeature
@@ -506,7 +506,7 @@ Public Class IPDFile
                             Case "AUTO_SURFACE_FEATURE"
                                 oDefAutoSurfacePoint.F_Spacer = CDbl(lTxt(5 + iTR6000))
                             Case "AUTO_POLYGON"
-                                oDefAutoPolygon.F_Spacer = CInt(lTxt(5 + iTR6000))
+                                oDefAutoPolygon.F_Spacer = CDbl(lTxt(5 + iTR6000))
                         End Select
                     Case "F_PITCH"
                         Select Case sActAutoFeature
@@ -515,7 +515,7 @@ Public Class IPDFile
                             Case "AUTO_CYLINDER"
                                 oDefAutoCylinder.F_Pitch = CDbl(lTxt(5 + iTR6000))
                             Case "AUTO_POLYGON"
-                                oDefAutoPolygon.F_Pitch = CInt(lTxt(5 + iTR6000))
+                                oDefAutoPolygon.F_Pitch = CDbl(lTxt(5 + iTR6000))
                         End Select
                     Case "F_DEPTH"
                         Select Case sActAutoFeature
@@ -532,7 +532,7 @@ Public Class IPDFile
                             Case "AUTO_SQUARE_SLOT"
                                 oDefAutoSquareSlot.F_Depth = CDbl(lTxt(5 + iTR6000))
                             Case "AUTO_POLYGON"
-                                oDefAutoPolygon.F_Depth = CInt(lTxt(5 + iTR6000))
+                                oDefAutoPolygon.F_Depth = CDbl(lTxt(5 + iTR6000))
                         End Select
                     Case "F_INDENT"
                         Select Case sActAutoFeature

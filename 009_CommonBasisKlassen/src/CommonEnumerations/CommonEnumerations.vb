@@ -33,8 +33,8 @@ Namespace Global.Common.CommonEnumerations
     Public NotInheritable Class CMDTYPE
         Public Const GRPBEGIN As PCDLRN.OBTYPE = PCDLRN.OBTYPE.ob_StartgroupCmd
         Public Const GRPEND As PCDLRN.OBTYPE = PCDLRN.OBTYPE.ob_EndgroupCmd
-        Public Const LABEL As PCDLRN.OBTYPE = PCDLRN.OBTYPE.ob_LabelCmd
-        Public Const WORKPLANE As PCDLRN.OBTYPE = PCDLRN.OBTYPE.ob_WorkplaneCmd
+        Public Const LABEL As PCDLRN.OBTYPE = PCDLRN.OBTYPE.ob_Label
+        Public Const WORKPLANE As PCDLRN.OBTYPE = PCDLRN.OBTYPE.ob_Workplane
 
         Private Sub New()
         End Sub

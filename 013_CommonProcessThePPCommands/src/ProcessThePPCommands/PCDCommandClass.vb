@@ -14,8 +14,8 @@ Namespace ProcessThePPCommands
     Inherits ObservableCollection(Of Command)
 #Region "Propertys"
     ''' <summary>
-    ''' RemoveItem and bwAsync_DoWork build the key from clsUid as Hi, a dash, then Lo. For example,
-    ''' Hi 12 and Lo 7 give "12-7". SetItem uses cmd.ID as the key instead.
+    ''' InsertItem, SetItem, RemoveItem and bwAsync_DoWork build the key from clsUid as Hi, a dash,
+    ''' then Lo. For example, Hi 12 and Lo 7 give "12-7".
     ''' </summary>
     Private ReadOnly i_DataDictionary_Cmds As New Dictionary(Of String, PCDLRN.Command)
     Private ReadOnly DataDictionary_FeatureCmdsWithVWID As New Dictionary(Of String, PCDLRN.Command)
@@ -67,6 +67,9 @@ Namespace ProcessThePPCommands
         ' The last inserted command is kept here, and bwAsync_DoWork reads it to build its
         ' dictionary key.
         _cmdPCD = item
+        Dim oID As New clsUid(item)
+        i_DataDictionary_Cmds(oID.Hi & "-" & oID.Lo) = item
+        If VerifyType.IsFeature(item) AndAlso VerifyID.IsVWFeature(item.ID) Then DataDictionary_FeatureCmdsWithVWID(item.ID) = item
       Catch ex As Exception
         Dim sTitle As String = String.Format("{0} - {1}()", NameOf(PCDCommandClass), NameOf(InsertItem))
         Dim image As System.Windows.MessageBoxImage = System.Windows.MessageBoxImage.Warning
@@ -78,6 +81,7 @@ Namespace ProcessThePPCommands
       MyBase.ClearItems()
       Try
         i_DataDictionary_Cmds.Clear()
+        DataDictionary_FeatureCmdsWithVWID.Clear()
       Catch ex As Exception
         Dim image As System.Windows.MessageBoxImage = System.Windows.MessageBoxImage.Warning
         MessageBox.Show(ex.Message, "PCDCommandClass  - ClearItems()", System.Windows.MessageBoxButton.OK, image)
@@ -93,6 +97,7 @@ Namespace ProcessThePPCommands
         Dim cmdKey As String = oID.Hi & "-" & oID.Lo
         ' Dictionary.Remove returns False for a missing key and does not throw.
         i_DataDictionary_Cmds.Remove(cmdKey)
+        DataDictionary_FeatureCmdsWithVWID.Remove(oCMD.ID)
       Catch ex As Exception
         Dim image As System.Windows.MessageBoxImage = System.Windows.MessageBoxImage.Warning
         MessageBox.Show(ex.Message, "PCDCommandClass  - RemoveItem()", System.Windows.MessageBoxButton.OK, image)
@@ -102,10 +107,11 @@ Namespace ProcessThePPCommands
       MyBase.SetItem(index, item)
       Try
         Dim cmd As Command = Me.Items(index)
-        Dim oID As String = cmd.ID
-        ' Indexer assignment adds or overwrites, so a repeated ID replaces the entry and does not
+        Dim oID As New clsUid(cmd)
+        ' Indexer assignment adds or overwrites, so a repeated key replaces the entry and does not
         ' throw.
-        i_DataDictionary_Cmds(oID) = item
+        i_DataDictionary_Cmds(oID.Hi & "-" & oID.Lo) = item
+        If VerifyType.IsFeature(item) AndAlso VerifyID.IsVWFeature(item.ID) Then DataDictionary_FeatureCmdsWithVWID(item.ID) = item
       Catch ex As Exception
         Dim image As System.Windows.MessageBoxImage = System.Windows.MessageBoxImage.Warning
         MessageBox.Show(ex.Message, "PCDCommandClass  - SetItem()", System.Windows.MessageBoxButton.OK, image)

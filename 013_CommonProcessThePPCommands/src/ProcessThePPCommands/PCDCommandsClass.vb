@@ -81,13 +81,13 @@ Namespace ProcessThePPCommands
         MyBase.ClearItems()
     End Sub
     Protected Overrides Sub RemoveItem(ByVal index As Integer)
-        MyBase.RemoveItem(index)
         Try
             Dim oCMD As PCDCommandClass = Me.Items(index)
         Catch ex As Exception
             Dim image As System.Windows.MessageBoxImage = System.Windows.MessageBoxImage.Warning
             MessageBox.Show(ex.Message, "PCDCommandsClass  - RemoveItem()", System.Windows.MessageBoxButton.OK, image)
         End Try
+        MyBase.RemoveItem(index)
     End Sub
     Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As PCDCommandClass)
         MyBase.SetItem(index, item)

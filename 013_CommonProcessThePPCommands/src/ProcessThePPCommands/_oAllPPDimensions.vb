@@ -104,8 +104,8 @@ Public Class oOnePPDimension
         End With
     End Sub
     ''' <summary>
-    ''' Turns every command after the dimension into an axis until one of type 1001 is reached. That
-    ''' command's ID becomes EndLocation.
+    ''' Turns every command after the dimension into an axis until one of type 1001 is reached (or the
+    ''' program ends). That command's ID becomes EndLocation.
     ''' </summary>
     Public Sub ProcessLocationDimension(ByRef curCmd As PCDLRN.Command, ByRef iCmdCounter As Integer)
         With curCmd
@@ -115,7 +115,7 @@ Public Class oOnePPDimension
                 _Feat1_ID = .Feat1
             End With
             Do
-                curCmd.Next()
+                If Not curCmd.Next() Then Exit Do
                 iCmdCounter += 1
                 Select Case curCmd.Type
                     ' Prev leaves curCmd on the last axis command, or on the dimension itself if
@@ -139,7 +139,7 @@ Public Class oOnePPDimension
                 _Feat1_ID = .Feat1
             End With
             Do
-                curCmd.Next()
+                If Not curCmd.Next() Then Exit Do
                 iCmdCounter += 1
                 Select Case curCmd.Type
                     Case CType(1201, PCDLRN.OBTYPE) : curCmd.GetUniqueID(EndLocation.Hi, EndLocation.Lo) : curCmd.Prev() : Exit Do
@@ -308,14 +308,15 @@ Public Class oMeasuredFeatures
     End Function
 End Class
 Public Class oToolkitFeatures
-    Inherits ObservableCollection(Of PCDLRN.Command)
+    Inherits ObservableCollection(Of PCDCommandClass)
     Public Sub New()
     End Sub
     Public Function FindByID(ByVal ID As String) As PCDLRN.Command
         FindByID = Nothing
-        For Each onePart As PCDLRN.Command In Me
+        For Each onePart As PCDCommandClass In Me
             'look at first command with part (only one PCDCommandClass existing for each part)
             If String.Equals(CType(onePart.Item(0), PCDLRN.ICommand).ID, ID) Then
+                FindByID = onePart(0) : Exit Function
             End If
         Next
     End Function

@@ -56,7 +56,7 @@ Namespace SharedPattern
 
 #Region "DAIMLER"
         Public Shared Property PatternDaimlerFeatureID As String = "[A-Z]{7}\d_\d\d[M]?|[A-Z]\d{10}_\d{4}"
-        Public Shared Property PatternDaimlerFeatureID_PO As String = PatternDaimlerFeatureID & "_PO"
+        Public Shared Property PatternDaimlerFeatureID_PO As String = "(?:" & PatternDaimlerFeatureID & ")_PO"
 
 #End Region
 
@@ -112,7 +112,7 @@ Namespace SharedPattern
                     ret = False
                     Exit Try
                 End If
-                Dim regex As New Regex(RegexPattern.PatternVW_RefPlane)
+                Dim regex As New Regex(Pattern)
                 Dim matches As MatchCollection = regex.Matches(sID)
                 ' Exactly one match counts. An ID containing two matches returns False, as do
                 ' empty input and any caught exception.
@@ -121,7 +121,7 @@ Namespace SharedPattern
                 End If
 
             Catch ex As Exception
-                System.Windows.MessageBox.Show(ex.Message, "RegexPattern - IsNameMatchingVW_RefPlane")
+                System.Windows.MessageBox.Show(ex.Message, "RegexPattern - IsIDMatchingPattern")
             End Try
 
             Return ret

@@ -120,6 +120,14 @@ Public Class SharedCompiledRegex
             Return _RegexBMWFeature
         End Get
     End Property
+    ''' <summary>
+    ''' IXVIVAN is the other name of the BMW convention: the same instance as RegexBMWFeature.
+    ''' </summary>
+    Public Shared ReadOnly Property RegexIXVIVANFeature() As Regex
+        Get
+            Return _RegexBMWFeature
+        End Get
+    End Property
     Public Shared ReadOnly Property RegexBMWFeature_PO() As Regex
         Get
             Return _RegexBMWFeature_PO

@@ -76,7 +76,7 @@ Public Class ClsCloseApplication
             ' so RunWorkerCompleted fires at least that much later.
             PCDConnectPresenter.DisconnectFromPCD()
             ' Wait 1100 milliseconds.
-            Threading.Thread.Sleep(1100)
+            System.Threading.Thread.Sleep(1100)
 
         Catch ex As Exception
             ' This runs on the worker thread. Exceptions caught here do not reach
@@ -109,10 +109,7 @@ Public Class ClsCloseApplication
                 ' the DoWork event handler, the Cancelled
                 ' flag may not have been set, even though
                 ' CancelAsync was called.
-            Else
-                Debugger.Break()
             End If
-            Debugger.Break()
         Catch ex As Exception
             MessageBox.Show(ex.Message, StrFunctionName, MessageBoxButton.OK, MessageBoxImage.Error)
         End Try

@@ -371,6 +371,28 @@ Namespace ViewModel
             End Set
         End Property
 
+        Private _ConnectedCounter As Integer
+        Public Property ConnectedCounter As Integer
+            Get
+                Return _ConnectedCounter
+            End Get
+            Set(ByVal value As Integer)
+                _ConnectedCounter = value
+                OnPropertyChanged(NameOf(ConnectedCounter))
+            End Set
+        End Property
+
+        Private _VersionString As String
+        Public Property VersionString As String
+            Get
+                Return _VersionString
+            End Get
+            Set(ByVal value As String)
+                _VersionString = value
+                OnPropertyChanged(NameOf(VersionString))
+            End Set
+        End Property
+
         ''' <summary>
         ''' Stored on PCDConnect rather than on the instance, so all instances share the value.
         ''' PropertyChanged fires only on the instance whose setter ran.

@@ -81,27 +81,38 @@ Namespace ViewModel 'Development
                 ' reference count to zero and returns the new count, which is what gets traced.
                 If Not PCD Is Nothing Then
                     If Not PCD.PartPrograms Is Nothing Then
-                        Trace.WriteLine(Marshal.FinalReleaseComObject(PCD.PartPrograms))
-                        Marshal.FinalReleaseComObject(PCD.PartPrograms)
+                        If Marshal.IsComObject(PCD.PartPrograms) Then
+                            Trace.WriteLine(Marshal.FinalReleaseComObject(PCD.PartPrograms))
+                            Marshal.FinalReleaseComObject(PCD.PartPrograms)
+                        End If
                     End If
                     If Not PCD.ActivePartProgram Is Nothing Then
                         If TypeOf PCD.ActivePartProgram Is Common.PCDWrapper.ClsPPWrapper Then
                             Dim wClsPPWrapper As Common.PCDWrapper.ClsPPWrapper = TryCast(PCD.ActivePartProgram, Common.PCDWrapper.ClsPPWrapper)
-                            Trace.WriteLine(Marshal.FinalReleaseComObject(wClsPPWrapper.PP))
-                            Marshal.FinalReleaseComObject(wClsPPWrapper.PP)
+                            If Marshal.IsComObject(wClsPPWrapper.PP) Then
+                                Trace.WriteLine(Marshal.FinalReleaseComObject(wClsPPWrapper.PP))
+                                Marshal.FinalReleaseComObject(wClsPPWrapper.PP)
+                            End If
                         Else
-                            Trace.WriteLine(Marshal.FinalReleaseComObject(PCD.ActivePartProgram))
-                            Marshal.FinalReleaseComObject(PCD.ActivePartProgram)
+                            If Marshal.IsComObject(PCD.ActivePartProgram) Then
+                                Trace.WriteLine(Marshal.FinalReleaseComObject(PCD.ActivePartProgram))
+                                Marshal.FinalReleaseComObject(PCD.ActivePartProgram)
+                            End If
                         End If
                     End If
                     If TypeOf PCD Is Common.PCDWrapper.WrapperPCDApplication Then
                         Dim wWrapperPCDApplication As Common.PCDWrapper.WrapperPCDApplication = TryCast(PCD, Common.PCDWrapper.WrapperPCDApplication)
-                        Trace.WriteLine(Marshal.FinalReleaseComObject(wWrapperPCDApplication.Application))
-                        Marshal.FinalReleaseComObject(wWrapperPCDApplication.Application)
+                        If Marshal.IsComObject(wWrapperPCDApplication.Application) Then
+                            Trace.WriteLine(Marshal.FinalReleaseComObject(wWrapperPCDApplication.Application))
+                            Marshal.FinalReleaseComObject(wWrapperPCDApplication.Application)
+                        End If
                     Else
-                        Trace.WriteLine(Marshal.FinalReleaseComObject(PCD))
-                        Marshal.FinalReleaseComObject(PCD)
+                        If Marshal.IsComObject(PCD) Then
+                            Trace.WriteLine(Marshal.FinalReleaseComObject(PCD))
+                            Marshal.FinalReleaseComObject(PCD)
+                        End If
                     End If
+                    ReleaseCOMObjectsAndCargageCollection(PCD)
                     ' Cleared only after the child releases, because the reads above all go
                     ' through PCD.
                     PCD = Nothing
@@ -136,8 +147,6 @@ Namespace ViewModel 'Development
                 Trace.WriteLine("GC.WaitForPendingFinalizers()")
 
                 Trace.WriteLine("IsPCDConnectFromSwitch (Done): " & Common.BasisKlassen.DateHelper.GetFormattedTime)
-
-                ReleaseCOMObjectsAndCargageCollection(PCD)
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message, Method, MessageBoxButton.OK, MessageBoxImage.Warning)
@@ -186,11 +195,15 @@ Namespace ViewModel 'Development
                 If Not PP Is Nothing Then
                     If TypeOf PCD.ActivePartProgram Is Common.PCDWrapper.ClsPPWrapper Then
                         Dim wClsPPWrapper As Common.PCDWrapper.ClsPPWrapper = TryCast(PCD.ActivePartProgram, Common.PCDWrapper.ClsPPWrapper)
-                        Trace.WriteLine(Marshal.FinalReleaseComObject(wClsPPWrapper.PP))
-                        Marshal.FinalReleaseComObject(wClsPPWrapper.PP)
+                        If Marshal.IsComObject(wClsPPWrapper.PP) Then
+                            Trace.WriteLine(Marshal.FinalReleaseComObject(wClsPPWrapper.PP))
+                            Marshal.FinalReleaseComObject(wClsPPWrapper.PP)
+                        End If
                     Else
-                        Trace.WriteLine(Marshal.FinalReleaseComObject(PCD.ActivePartProgram))
-                        Marshal.FinalReleaseComObject(PCD.ActivePartProgram)
+                        If Marshal.IsComObject(PCD.ActivePartProgram) Then
+                            Trace.WriteLine(Marshal.FinalReleaseComObject(PCD.ActivePartProgram))
+                            Marshal.FinalReleaseComObject(PCD.ActivePartProgram)
+                        End If
                     End If
                 End If
             Catch ex As Exception
@@ -218,7 +231,7 @@ Namespace ViewModel 'Development
         ''' previous flag value. A Nothing PP fails at FullName and lands in the catch without
         ''' raising the event.
         ''' </summary>
-        Public Sub PP_Events(PP As PCDLRN.PartProgram)
+        Public Sub PP_Events(PP As PCDLRN.PartProgram) Handles EventsPCD.OnOpenPartProgram
             Dim Method As String = $"{ConstClassName} - {NameOf(PP_Events)}.OnOpenPartProgram"
             Try
                 Trace.WriteLine(Method)
@@ -236,7 +249,7 @@ Namespace ViewModel 'Development
         ''' ClosePartProgramEvent is routed to ReleasePartProgramm by InitializeViewModel. A Nothing
         ''' PP fails at FullName, so nothing is released.
         ''' </summary>
-        Public Sub OnClosePartProgram(PP As PCDLRN.PartProgram)
+        Public Sub OnClosePartProgram(PP As PCDLRN.PartProgram) Handles EventsPCD.OnClosePartProgram
             Dim Method As String = $"{ConstClassName} - {NameOf(OnClosePartProgram)}"
             Try
                 Trace.WriteLine(Method)
@@ -249,21 +262,22 @@ Namespace ViewModel 'Development
             End Try
         End Sub
 
-        Private Sub EventsPCD_OnClosingApplication(ByVal UserExit As Boolean, ByVal LockObjectCount As Integer)
+        Private Sub EventsPCD_OnClosingApplication(ByVal UserExit As Boolean, ByVal LockObjectCount As Integer) Handles EventsPCD.OnClosingApplication
             Dim Method As String = $"{ConstClassName} - {NameOf(EventsPCD_OnClosingApplication)}.OnClosingApplication"
             Try
+                RaiseEvent OnClosingApplicationEvent(UserExit, LockObjectCount)
             Catch ex As Exception
             End Try
         End Sub
 
-        Public Sub OnUpdateStatusMessage(_msg As String)
+        Public Sub OnUpdateStatusMessage(_msg As String) Handles EventsPCD.OnUpdateStatusMessage
             Dim Method As String = $"{ConstClassName} - {NameOf(PCDLRN.ApplicationObjectEvents)}.{NameOf(OnUpdateStatusMessage)}"
             Try
             Catch ex As Exception
             End Try
         End Sub
 
-        Public Sub OnDialogOpen(ByVal _DmisDialog As PCDLRN.DmisDialog)
+        Public Sub OnDialogOpen(ByVal _DmisDialog As PCDLRN.DmisDialog) Handles EventsPCD.OnDialogOpen
             Dim Method As String = $"{ConstClassName} - {NameOf(PCDLRN.ApplicationObjectEvents)}.{NameOf(OnDialogOpen)}"
             Try
                 Trace.WriteLine(Method)
@@ -275,7 +289,7 @@ Namespace ViewModel 'Development
         ''' <summary>
         ''' Only traces the dialog id and message. No button is chosen here.
         ''' </summary>
-        Public Sub OnOpenRemotePanelDialog(ByVal PartProg As PCDLRN.PartProgram, ByVal DialogId As Integer, ByVal hWnd As Integer, ByVal Message As String, ByVal BtnId1 As Integer, ByVal BtnId2 As Integer, ByVal BtnId3 As Integer, ByVal BtnId4 As Integer, ByVal DefaultBtn As Integer)
+        Public Sub OnOpenRemotePanelDialog(ByVal PartProg As PCDLRN.PartProgram, ByVal DialogId As Integer, ByVal hWnd As Integer, ByVal Message As String, ByVal BtnId1 As Integer, ByVal BtnId2 As Integer, ByVal BtnId3 As Integer, ByVal BtnId4 As Integer, ByVal DefaultBtn As Integer) Handles EventsPCD.OnOpenRemotePanelDialog
             Dim Method As String = $"{ConstClassName} - {NameOf(PCDLRN.ApplicationObjectEvents)}.{NameOf(OnOpenRemotePanelDialog)}"
             Try
                 Trace.WriteLine(Method)
@@ -289,7 +303,7 @@ Namespace ViewModel 'Development
             System.Diagnostics.Debugger.Break()
         End Sub
 
-        Private Sub EventsPCD_OnObjectAboutToExecute(ByVal PartProg As PCDLRN.PartProgram, ByVal Cmmd As PCDLRN.Command)
+        Private Sub EventsPCD_OnObjectAboutToExecute(ByVal PartProg As PCDLRN.PartProgram, ByVal Cmmd As PCDLRN.Command) Handles EventsPCD.OnObjectAboutToExecute
             Dim Method As String = $"{ConstClassName} - {NameOf(PCDLRN.ApplicationObjectEvents)}.OnObjectAboutToExecute"
             Try
                 Trace.WriteLine(Method)
