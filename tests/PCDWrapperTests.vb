@@ -73,6 +73,7 @@ Public Class PCDWrapperTests
         Assert.Equal("PNT1", cmds.CurrentCommand.ID)
         Assert.Equal("A1", uid.FindCommandAndPositionCursorAboveIt().ID)
         Assert.Equal("A1", cmds.CurrentCommand.ID)
+        Assert.Equal("PNT1", uid.MarkCommand().ID)
 
         Assert.Equal("PNT1", uid.ScrollCommandIntoViewAndPositionCursorBehindIt().ID)
         Assert.Equal(4, cmds.Count)

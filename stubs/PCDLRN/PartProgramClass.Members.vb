@@ -230,8 +230,12 @@ Namespace PCDLRN
         Public Sub RefreshPart() Implements IPartProgram.RefreshPart
             Throw New NotImplementedException()
         End Sub
+        ''' <summary>The block's first and last command, found by unique id (016's MarkCommand).</summary>
+        Private _blockStart, _blockEnd As CommandData
         Public Function SetExecutionBlock(StartCommand As Command, endCommand As Command) As Boolean Implements IPartProgram.SetExecutionBlock
-            Throw New NotImplementedException()
+            _blockStart = _commands.DataOf(StartCommand)
+            _blockEnd = _commands.DataOf(endCommand)
+            Return _blockStart IsNot Nothing AndAlso _blockEnd IsNot Nothing
         End Function
         Public Function ExecuteByDynamicInspection(markAlignment As Boolean, markManualAlignmentFeature As Boolean, Mode As Integer) As Boolean Implements IPartProgram.ExecuteByDynamicInspection
             Throw New NotImplementedException()
