@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports System.Globalization
-Imports System.IO
 Imports System.Reflection
 Imports Microsoft.Win32
 Imports Common.BasisKlassen
@@ -87,29 +86,22 @@ Public Class BasisKlassenTests
 
     <Fact>
     Public Sub ConfiguratorLogicReadsLicensingKey()
-        Dim saved = Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH")
-        Dim folder = Path.Combine(Path.GetTempPath(), "basis-tests-registry")
-        Directory.CreateDirectory(folder)
-        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", folder)
-        Try
-            Dim hklm = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32)
-            Using k = hklm.CreateSubKey("SOFTWARE\BasisTest\Licensing")
-                k.SetValue("UseLMSLicensing", "1")
-                k.SetValue("LmsLicenseServers", "srv1;srv2")
-            End Using
-            Using k = hklm.CreateSubKey("SOFTWARE\BasisTestText\Licensing")
-                k.SetValue("UseLMSLicensing", "yes")
-            End Using
-            Assert.True(SharedMethods.ConfiguratorLogic.GetUseLMS("SOFTWARE\BasisTest"))
-            Assert.Equal("srv1;srv2", SharedMethods.ConfiguratorLogic.GetLicenseServer("SOFTWARE\BasisTest"))
-            ' Non-integer text, missing value, missing key.
-            Assert.False(SharedMethods.ConfiguratorLogic.GetUseLMS("SOFTWARE\BasisTestText"))
-            Assert.Equal("", SharedMethods.ConfiguratorLogic.GetLicenseServer("SOFTWARE\BasisTestText"))
-            Assert.False(SharedMethods.ConfiguratorLogic.GetUseLMS("SOFTWARE\BasisMissing"))
-            Assert.Equal("", SharedMethods.ConfiguratorLogic.GetLicenseServer("SOFTWARE\BasisMissing"))
-        Finally
-            Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", saved)
-        End Try
+        TestRegistry.UseTestRegistry()
+        Dim hklm = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32)
+        Using k = hklm.CreateSubKey("SOFTWARE\BasisTest\Licensing")
+            k.SetValue("UseLMSLicensing", "1")
+            k.SetValue("LmsLicenseServers", "srv1;srv2")
+        End Using
+        Using k = hklm.CreateSubKey("SOFTWARE\BasisTestText\Licensing")
+            k.SetValue("UseLMSLicensing", "yes")
+        End Using
+        Assert.True(SharedMethods.ConfiguratorLogic.GetUseLMS("SOFTWARE\BasisTest"))
+        Assert.Equal("srv1;srv2", SharedMethods.ConfiguratorLogic.GetLicenseServer("SOFTWARE\BasisTest"))
+        ' Non-integer text, missing value, missing key.
+        Assert.False(SharedMethods.ConfiguratorLogic.GetUseLMS("SOFTWARE\BasisTestText"))
+        Assert.Equal("", SharedMethods.ConfiguratorLogic.GetLicenseServer("SOFTWARE\BasisTestText"))
+        Assert.False(SharedMethods.ConfiguratorLogic.GetUseLMS("SOFTWARE\BasisMissing"))
+        Assert.Equal("", SharedMethods.ConfiguratorLogic.GetLicenseServer("SOFTWARE\BasisMissing"))
     End Sub
 
     Private Class ListProgress
