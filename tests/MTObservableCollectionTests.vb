@@ -39,13 +39,16 @@ Public Class MTObservableCollectionTests
         Dim owner As Owner = Nothing
         Dim ready As New ManualResetEventSlim()
         Dim uiThread As New Thread(Sub()
+                                       ' The thread's dispatcher exists before the owner, and ready is signalled from
+                                       ' inside its loop: Mono's dispatcher table is not thread-safe.
+                                       Dim uiDispatcher = Dispatcher.CurrentDispatcher
                                        owner = New Owner()
-                                       ready.Set()
+                                       uiDispatcher.BeginInvoke(DispatcherPriority.Normal, New Action(AddressOf ready.Set))
                                        Dispatcher.Run()
                                    End Sub)
         uiThread.IsBackground = True
         uiThread.Start()
-        ready.Wait()
+        Assert.True(ready.Wait(5000))
         Dim c As New MTObservableCollection(Of String)
         AddHandler c.CollectionChanged, AddressOf owner.OnChanged
         c.Add("x")
