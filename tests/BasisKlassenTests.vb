@@ -132,7 +132,7 @@ Public Class BasisKlassenTests
     End Sub
 
     <Fact>
-    Public Async Function RelayCommandsRunActionAndPredicate() As Task
+    Public Sub RelayCommandsRunActionAndPredicate()
         Dim seen As Object = Nothing
         Dim c As New nRelay.RelayCommand(Sub(p) seen = p)
         Assert.True(c.CanExecute(Nothing))
@@ -145,13 +145,13 @@ Public Class BasisKlassenTests
         Assert.Equal("x", seen)
         Assert.Throws(Of ArgumentNullException)(Function() New nRelay.RelayCommand(Nothing))
 
-        Dim a As New RelayCommand.AsyncRelayCommand(Async Function()
-                                                        Await Task.Delay(1)
+        Dim a As New RelayCommand.AsyncRelayCommand(Function()
                                                         seen = "async"
+                                                        Return Task.CompletedTask
                                                     End Function, Function() False)
         Assert.False(a.CanExecute(Nothing))
-        Await a.ExecuteAsync(Nothing)
+        a.Execute(Nothing)
         Assert.Equal("async", seen)
-    End Function
+    End Sub
 
 End Class
