@@ -55,9 +55,8 @@ Public Class CheckControlsForValidInput
             Return
         End If
 
-        ' The space test above is needed because NumberStyles.Integer would accept surrounding
-        ' whitespace. The StartsWith("0") test then rejects "0" and "05", so the first character
-        ' cannot be zero.
+        ' IsInteger takes digits only (NumberStyles.None: no sign, no whitespace). The
+        ' StartsWith("0") test then rejects "0" and "05", so the first character cannot be zero.
         If (IsInteger(textbox.Text)) Then
             ' Exclude leading 0
             If textbox.Text.StartsWith("0") Then
@@ -284,7 +283,7 @@ Public Class CheckControlsForValidInput
     Private Shared Function IsInteger(MayBeAnInteger As Object) As Boolean
         Dim value As Integer
         ' A Nothing argument becomes an empty string and gives False.
-        Return Integer.TryParse(Convert.ToString(MayBeAnInteger, System.Globalization.CultureInfo.InvariantCulture), System.Globalization.NumberStyles.Integer, Globalization.NumberFormatInfo.InvariantInfo, value)
+        Return Integer.TryParse(Convert.ToString(MayBeAnInteger, System.Globalization.CultureInfo.InvariantCulture), System.Globalization.NumberStyles.None, Globalization.NumberFormatInfo.InvariantInfo, value)
     End Function
     ''' <summary>
     ''' Checks if a value is a floating point value with type = double 

@@ -16,6 +16,7 @@ Partial Public Class PCDConnect
         Try
             _PCD = Get_PCDMISInstanceAndStatus(_Status)
             If _PCD IsNot Nothing Then
+                _ViewModel.PCD = _PCD
                 _ViewModel.IsPCDAccessible = True
                 _ViewModel.TooltipPCDConnect = Localized_Messages.ToolTip_Connected
                 _BlinkLedPCD?.RaiseBlinkEvent()
@@ -66,8 +67,8 @@ Partial Public Class PCDConnect
     End Function
 
     Public Shared Sub TurnLedsOff(ByRef _BlinkLedPCD As UserControl_BlinkLed, ByRef _BlinkLedPP As UserControl_BlinkLed, _ViewModel As ViewModel.ViewModel_PCDConnect, _Caller As String)
-        _BlinkLedPCD?.RaiseLedIsOffEvent()
-        _BlinkLedPP?.RaiseLedIsOffEvent()
+        _BlinkLedPCD?.Dispatcher.Invoke(AddressOf _BlinkLedPCD.RaiseLedIsOffEvent)
+        _BlinkLedPP?.Dispatcher.Invoke(AddressOf _BlinkLedPP.RaiseLedIsOffEvent)
     End Sub
 
 End Class

@@ -17,9 +17,8 @@ Partial Public Class ClsCommandsWrapper
     Inherits ObservableCollection(Of ClsCommandWrapper)
 
     ''' <summary>
-    ''' Keyed by command ID. When built by ToDictionary the comparison ignores case. When built
-    ''' by the duplicate fallback it uses the default case-sensitive comparer, so "P1" and "p1"
-    ''' are two keys there.
+    ''' Keyed by command ID. The comparison ignores case, whether built by ToDictionary or by
+    ''' the duplicate fallback, so "P1" and "p1" are one key.
     ''' </summary>
     Public Property CommandIdDictionary As Dictionary(Of String, ClsCommandWrapper)
 
@@ -98,7 +97,7 @@ Partial Public Class ClsCommandsWrapper
                     If Not String.IsNullOrEmpty(Kvp.Value.WrappedCmd.ID) Then
                         ' An already assigned CommandIdDictionary is reused, and entries are
                         ' added to it. A new one is created only when it is Nothing.
-                        If CommandIdDictionary Is Nothing Then CommandIdDictionary = New Dictionary(Of String, ClsCommandWrapper)
+                        If CommandIdDictionary Is Nothing Then CommandIdDictionary = New Dictionary(Of String, ClsCommandWrapper)(StringComparer.OrdinalIgnoreCase)
                         If Not CommandIdDictionary.ContainsKey(Kvp.Value.WrappedCmd.ID) Then
                             CommandIdDictionary.Add(Kvp.Value.WrappedCmd.ID, Kvp.Value.WrappedCmd)
                         Else

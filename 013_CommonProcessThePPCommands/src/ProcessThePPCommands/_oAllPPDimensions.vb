@@ -158,10 +158,10 @@ Public Class oOnePPDimension
         ' The item just added is the last one in the list, so the fields set through newAxis fill
         ' that list entry.
         Dim newAxis As oDimensionAxis = Axis(Axis.Count - 1)
-        newAxis.PCDCmd = curCmd
         newAxis.PCDDimensionCmd = dimensionCmd
         newAxis.Name = Name
         curCmd.GetUniqueID(newAxis.UID.Hi, newAxis.UID.Lo)
+        newAxis.PCDCmd = curCmd.Parent.FindByUniqueID(newAxis.UID.Hi, newAxis.UID.Lo)
     End Sub
 End Class
 
