@@ -60,7 +60,7 @@ Public Class PCDConnectTests
             pp.Commands.Add("170").Comment = "world"
             Assert.Equal("170", cmd.Type)
             Assert.Equal({"hello", "world"}, Comments(pp))
-            Assert.Equal("hello", DirectCast(pp.Commands, PCDCommandCollectionWrapper)(0).Comment)
+            Assert.Equal("hello", DirectCast(pp.Commands, PCDCommandCollectionWrapper)(1).Comment)
             Assert.True(pp.IsDirty)
             pp.Save()
             Assert.False(pp.IsDirty)
@@ -87,6 +87,26 @@ Public Class PCDConnectTests
         Assert.Contains("Opened: C:\Test.prg", text)
         text = Output(AddressOf examples.ProductionExample)
         Assert.Contains("Opened: MyPart.prg", text)
+    End Sub
+
+    <Fact>
+    Public Sub Examples_SeeTheCommentsAnotherConnectionAdded()
+        Using pcd As New Connection(New PCDApplicationWrapper())
+            Assert.True(pcd.Connect())
+            Dim pp = pcd.OpenPartProgram("C:\Routines\MyPart.prg")
+            pp.Commands.Add("COMMENT").Comment = "TODO check clamp"
+            pp.Commands.Add("COMMENT").Comment = "TELLERIX 1"
+            Dim last = pp.Commands.Add("COMMENT")
+            pp.Save()
+            last.Comment = "TELLERIX 2"
+            Assert.True(pp.IsDirty)
+        End Using
+        Dim docs As New CommentPropertyDocumentation()
+        Assert.Contains("Found comment: TELLERIX 2", Output(AddressOf docs.Example1_ReadComment))
+        Assert.Equal("Updated comment: DONE check clamp", Output(AddressOf docs.Example3_ModifyComment).Trim())
+        Assert.Contains("Found comment: DONE check clamp", Output(AddressOf docs.Example1_ReadComment))
+        Assert.Equal("Found 2 TELLERIX comments", Output(AddressOf docs.Example4_FindTellerixComments).Trim())
+        Call New PCDLRN.ApplicationClass().PartPrograms.Remove("MyPart.prg")
     End Sub
 
     <Fact>

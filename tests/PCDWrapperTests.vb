@@ -76,7 +76,7 @@ Public Class PCDWrapperTests
         Assert.Equal("PNT1", uid.MarkCommand().ID)
 
         Assert.Equal("PNT1", uid.ScrollCommandIntoViewAndPositionCursorBehindIt().ID)
-        Assert.Equal(4, cmds.Count)
+        Assert.Equal(5, cmds.Count)
         Assert.Equal("PNT1", cmds.CurrentCommand.ID)
         Assert.Equal($"None - Type= ,  (Uid= {uid.Lo},{uid.Hi})", uid.ToString())
 

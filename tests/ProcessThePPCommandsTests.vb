@@ -9,7 +9,7 @@ Imports R = Common.ProcessThePPCommands.SharedRegex.SharedCompiledRegex
 
 Public Class ProcessThePPCommandsTests
 
-    ' A program in the stand-in holding commands of these (type, ID) pairs, in order.
+    ' A program in the stand-in holding, behind its start alignment, commands of these (type, ID) pairs, in order.
     Private Shared Function Program(ParamArray cmds() As Object) As Commands
         Dim c As Commands = New ApplicationClass().PartPrograms.Add("p.prg", 0, "", "").Commands
         For i = 0 To cmds.Length - 1 Step 2
@@ -60,30 +60,31 @@ Public Class ProcessThePPCommandsTests
     Public Sub OnePPDimension_ReadsTheSampleProgram()
         Dim c = Program(201, "MLABC1234_LXAB", 104, "", 1000, "LOC1", 1002, "", 1003, "", 1004, "", 1001, "",
                         1107, "DIST1", 1200, "TP1", 1201, "")
-        c.Item(3).DimensionCommand.Feat1 = "MLABC1234_LXAB"
-        c.Item(8).DimensionCommand.Feat1 = "F1" : c.Item(8).DimensionCommand.Feat2 = "F2"
+        c.Item(4).DimensionCommand.Feat1 = "MLABC1234_LXAB"
+        c.Item(9).DimensionCommand.Feat1 = "F1" : c.Item(9).DimensionCommand.Feat2 = "F2"
 
-        Dim cur = c.Item(3), n = 0
+        Dim cur = c.Item(4), n = 0
         Dim loc As New oOnePPDimension(cur, n)
         Assert.Equal({"LOC1", "MLABC1234_LXAB"}, {loc.Name, loc.Feat1_ID})
-        Uid(c.Item(3), loc.StartLocation)
+        Uid(c.Item(4), loc.StartLocation)
         Assert.Equal(3, loc.Axis.Count)
         For i = 0 To 2
             Assert.Equal("LOC1", loc.Axis(i).Name)
-            Uid(c.Item(4 + i), loc.Axis(i).UID)
+            Uid(c.Item(5 + i), loc.Axis(i).UID)
+            Uid(loc.Axis(i).PCDCmd, loc.Axis(i).UID)
         Next
-        Uid(c.Item(7), loc.EndLocation)
+        Uid(c.Item(8), loc.EndLocation)
         Assert.Equal(4, n)
         Assert.Equal(CType(1004, OBTYPE), cur.Type)
 
-        Dim dist As New oOnePPDimension(c.Item(8), n)
+        Dim dist As New oOnePPDimension(c.Item(9), n)
         Assert.Equal({"DIST1", "F1", "F2"}, {dist.Name, dist.Feat1_ID, dist.Feat2_ID})
         Assert.Empty(dist.Axis)
         Assert.Equal({0, 0}, {dist.EndLocation.Hi, dist.EndLocation.Lo})
 
-        cur = c.Item(9)
+        cur = c.Item(10)
         Dim tp As New oOnePPDimension(cur, n)
-        Uid(c.Item(10), tp.EndLocation)
+        Uid(c.Item(11), tp.EndLocation)
         Assert.Equal("TP1", cur.ID)
         Assert.Equal(5, n)
     End Sub
@@ -91,7 +92,7 @@ Public Class ProcessThePPCommandsTests
     <Fact>
     Public Sub OnePPDimension_LocationWithoutEnd_StopsAtTheLastCommand()
         Dim c = Program(1000, "LOC1", 1002, "")
-        Dim loc As New oOnePPDimension(c.Item(1), 0)
+        Dim loc As New oOnePPDimension(c.Item(2), 0)
         Assert.Single(loc.Axis)
         Assert.Equal({0, 0}, {loc.EndLocation.Hi, loc.EndLocation.Lo})
     End Sub
@@ -99,30 +100,30 @@ Public Class ProcessThePPCommandsTests
     <Fact>
     Public Sub OnePPComment_ReadsTextAndId()
         Dim c = Program(170, "")
-        c.Item(1).CommentCommand.Comment = "check clamp"
-        Dim com As New oOnePPComment(c.Item(1), 0)
+        c.Item(2).CommentCommand.Comment = "check clamp"
+        Dim com As New oOnePPComment(c.Item(2), 0)
         Assert.Equal("check clamp", com.Comment)
-        Uid(c.Item(1), com.StartLocation)
+        Uid(c.Item(2), com.StartLocation)
     End Sub
 
     <Fact>
     Public Sub PositiveReporting_NeedsFeatureSelectionAndEachAxisValue()
         Dim c = Program(196, "", 196, "", 195, "")
-        For i = 1 To 3
+        For i = 2 To 4
             c.Item(i).SetToggleString(1, ENUM_FIELD_TYPES.IF1_POSITIVE_REPORTION_X, 0)
             c.Item(i).SetToggleString(2, ENUM_FIELD_TYPES.IF2_POSITIVE_REPORTION_Y, 0)
             c.Item(i).SetToggleString(1, ENUM_FIELD_TYPES.IF3_POSITIVE_REPORTION_Z, 0)
-            c.Item(i).SetToggleString(If(i = 2, 2, 1), ENUM_FIELD_TYPES.IF10_FEATURE_SELECTION, 0)
+            c.Item(i).SetToggleString(If(i = 3, 2, 1), ENUM_FIELD_TYPES.IF10_FEATURE_SELECTION, 0)
         Next
         Dim flags = Function(p As oPositiveReporting) {p.IsPositivReporting_X, p.IsPositivReporting_Y, p.IsPositivReporting_Z}
-        Assert.Equal({True, True, False}, flags(New oPositiveReporting(c.Item(1))))
-        Assert.Equal({False, False, False}, flags(New oPositiveReporting(c.Item(2))))
+        Assert.Equal({True, True, False}, flags(New oPositiveReporting(c.Item(2))))
         Assert.Equal({False, False, False}, flags(New oPositiveReporting(c.Item(3))))
+        Assert.Equal({False, False, False}, flags(New oPositiveReporting(c.Item(4))))
     End Sub
 
     <Fact>
     Public Sub Move_TakesPointDirectionAndAngle()
-        Dim cmd = Program(150, "").Item(1)
+        Dim cmd = Program(150, "").Item(2)
         cmd.MoveCommand.XYZ.XYZ(1, 2, 3)
         cmd.MoveCommand.Direction = CType(2, MOVEDIRECTION)
         cmd.MoveCommand.Angle = 45

@@ -9,9 +9,10 @@ Namespace PCDLRN
         Public Property StatusBar As String Implements IApplication.StatusBar
         Public Property CurrentFolder As String Implements IApplication.CurrentFolder
         Public Property _Name As String Implements IApplication._Name
+        ''' <summary>The stand-in assembly's own location (where the real one names its program file).</summary>
         Public ReadOnly Property FullName As String Implements IApplication.FullName
             Get
-                Throw New NotImplementedException()
+                Return GetType(ApplicationClass).Assembly.Location
             End Get
         End Property
         Public ReadOnly Property Path As String Implements IApplication.Path
@@ -59,7 +60,6 @@ Namespace PCDLRN
                 Throw New NotImplementedException()
             End Get
         End Property
-        Public Property Visible As Boolean Implements IApplication.Visible
         Public Property OperatorMode As Boolean Implements IApplication.OperatorMode
         Public Property RemotePanelMode As Boolean Implements IApplication.RemotePanelMode
         Public Property MMSInspectConnected As Boolean Implements IApplication.MMSInspectConnected
@@ -144,9 +144,10 @@ Namespace PCDLRN
                 Throw New NotImplementedException()
             End Get
         End Property
+        Private Shared ReadOnly _applicationSettings As New ApplicationSettingsClass()
         Public ReadOnly Property ApplicationSettings As ApplicationSettings Implements IApplication.ApplicationSettings
             Get
-                Throw New NotImplementedException()
+                Return _applicationSettings
             End Get
         End Property
         Public ReadOnly Property ReportTemplates As ReportTemplates Implements IApplication.ReportTemplates
@@ -174,9 +175,10 @@ Namespace PCDLRN
                 Throw New NotImplementedException()
             End Get
         End Property
+        Private Shared _lmsLicense As LmsLicenseClass
         Public ReadOnly Property LmsLicense As LmsLicense Implements IApplication.LmsLicense
             Get
-                Throw New NotImplementedException()
+                Return _lmsLicense
             End Get
         End Property
         Public ReadOnly Property CurrentLanguage As Enum_Language_Type Implements IApplication.CurrentLanguage
@@ -184,14 +186,16 @@ Namespace PCDLRN
                 Throw New NotImplementedException()
             End Get
         End Property
+        Private Shared ReadOnly _automationSettings As New AutomationSettingsClass()
         Public ReadOnly Property AutomationSettings As AutomationSettings Implements IApplication.AutomationSettings
             Get
-                Throw New NotImplementedException()
+                Return _automationSettings
             End Get
         End Property
+        Private Shared _hullLicense As HullLicenseClass
         Public ReadOnly Property HullLicense As HullLicense Implements IApplication.HullLicense
             Get
-                Throw New NotImplementedException()
+                Return _hullLicense
             End Get
         End Property
         Public Sub Help(HelpFile As String, HelpContext As Integer, HelpString As String) Implements IApplication.Help

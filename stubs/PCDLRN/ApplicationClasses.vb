@@ -5,15 +5,30 @@ Imports System.Runtime.InteropServices
 
 Namespace PCDLRN
 
+    ''' <summary>
+    ''' The measuring software is one running process: every application object made in this
+    ''' process shares its state (open programs, active program, events, version, visibility,
+    ''' lock count, settings and licence objects).
+    ''' </summary>
     <ProgId("PCDLRN.Application")>
     Partial Public Class ApplicationClass
         Implements Application
 
-        Private ReadOnly _partPrograms As PartProgramsClass
-        Private ReadOnly _events As New ApplicationObjectEventsClass()
+        Private Shared _partPrograms As PartProgramsClass
+        Private Shared ReadOnly _events As New ApplicationObjectEventsClass()
+        Private Shared _activePartProgram As PartProgram
+        Private Shared _versionString As String = GetType(ApplicationClass).Assembly.GetName().Version.ToString()
+        Private Shared _visible As Boolean
+        Private Shared _lockObjectCount As Integer
 
         Public Sub New()
-            _partPrograms = New PartProgramsClass(Me)
+            SyncLock _events
+                If _partPrograms Is Nothing Then
+                    _partPrograms = New PartProgramsClass(Me)
+                    _lmsLicense = New LmsLicenseClass(Me)
+                    _hullLicense = New HullLicenseClass(Me)
+                End If
+            End SyncLock
         End Sub
 
         Public ReadOnly Property PartPrograms As PartPrograms Implements IApplication.PartPrograms
@@ -23,6 +38,13 @@ Namespace PCDLRN
         End Property
 
         Public Property ActivePartProgram As PartProgram Implements IApplication.ActivePartProgram
+            Get
+                Return _activePartProgram
+            End Get
+            Set(value As PartProgram)
+                _activePartProgram = value
+            End Set
+        End Property
 
         Public Property ApplicationEvents As ApplicationObjectEvents Implements IApplication.ApplicationEvents
             Get
@@ -39,9 +61,34 @@ Namespace PCDLRN
             End Get
         End Property
 
-        ''' <summary>Settable on the stand-in; the interface reads it only.</summary>
-        Public Property VersionString As String = "" Implements IApplication.VersionString
+        ''' <summary>The stand-in assembly's own version; settable on the stand-in (the interface reads it only).</summary>
+        Public Property VersionString As String Implements IApplication.VersionString
+            Get
+                Return _versionString
+            End Get
+            Set(value As String)
+                _versionString = value
+            End Set
+        End Property
+
+        Public Property Visible As Boolean Implements IApplication.Visible
+            Get
+                Return _visible
+            End Get
+            Set(value As Boolean)
+                _visible = value
+            End Set
+        End Property
+
         Public Property LockObjectCount As Integer Implements IApplication.LockObjectCount
+            Get
+                Return _lockObjectCount
+            End Get
+            Set(value As Integer)
+                _lockObjectCount = value
+            End Set
+        End Property
+
         Public Property UserExit As Boolean Implements IApplication.UserExit
 
         Public Sub Quit() Implements IApplication.Quit
@@ -107,9 +154,9 @@ Namespace PCDLRN
             Return pp
         End Function
 
-        ''' <summary>A new, empty program with that file name, made active.</summary>
+        ''' <summary>A new program with that file name (holding only its start alignment), made active.</summary>
         Public Function Add(Name As String, Units As UNITTYPE, Machine As String, ProbeFile As String) As PartProgram Implements IPartPrograms.Add
-            Dim pp As New PartProgramClass(_app, Me, Name)
+            Dim pp As New PartProgramClass(_app, Me, Name) With {.Units = Units}
             _list.Add(pp)
             _app.ActivePartProgram = pp
             _app.Events.RaiseOpen(pp)
@@ -164,6 +211,9 @@ Namespace PCDLRN
             _parent = parent
             _commands = New CommandsClass(Me)
             FullName = fileName
+            ' As in the measuring software, a program starts with a start alignment (identity matrices).
+            _commands.Add(OBTYPE.START_ALIGN, True).ID = "A0"
+            IsModified = False
         End Sub
 
         Friend ReadOnly Property AppObject As ApplicationClass

@@ -42,10 +42,14 @@ Namespace PCDLRN
                 Throw New NotImplementedException()
             End Get
         End Property
-        Public ReadOnly Property Feature As ENUM_FEATURE_TYPES Implements ICommand.Feature
+        ''' <summary>Stored per command; set it on the stand-in (the interface reads it only).</summary>
+        Public Property Feature As ENUM_FEATURE_TYPES Implements ICommand.Feature
             Get
-                Throw New NotImplementedException()
+                Return _data.FeatureType
             End Get
+            Set(value As ENUM_FEATURE_TYPES)
+                _data.FeatureType = value
+            End Set
         End Property
         Public ReadOnly Property BladeScanCommand As BladeScanCommand Implements ICommand.BladeScanCommand
             Get
@@ -218,7 +222,7 @@ Namespace PCDLRN
         End Property
         Public ReadOnly Property Strategies As Strategies Implements ICommand.Strategies
             Get
-                Throw New NotImplementedException()
+                Return New StrategiesClass(_cmds.Cursor(_data))
             End Get
         End Property
         Public ReadOnly Property FCFCommand As FCFCommand Implements ICommand.FCFCommand

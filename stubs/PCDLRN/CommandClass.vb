@@ -420,8 +420,9 @@ Namespace PCDLRN
 #Region "Expressions"
         ''' <summary>
         ''' GETCOMMAND(code, "UP"|"DOWN", n): the n-th command of that type code counted from this one
-        ''' (included). GETSETTING("LangStr(word)"): the word; GETSETTING(name) and PROBEDATA(name):
-        ''' the program's stored Settings/ProbeData values. Nothing when there is no answer.
+        ''' (included), or a command variable whose CommandValue is Nothing when there is none.
+        ''' GETSETTING("LangStr(word)"): the word; GETSETTING(name) and PROBEDATA(name): the program's
+        ''' stored Settings/ProbeData values. Nothing when there is no answer.
         ''' </summary>
         Public Function SolveExpression(Expression As String) As Variable Implements ICommand.SolveExpression, ICommand.OptimizedSolveExpression
             Dim m = Regex.Match(Expression, "^\s*GETCOMMAND\(\s*""?(\d+)""?\s*,\s*""(UP|DOWN)""\s*,\s*""?(\d+)""?\s*\)\s*$", RegexOptions.IgnoreCase)
@@ -441,7 +442,7 @@ Namespace PCDLRN
                         i += stepBy
                     End While
                 End SyncLock
-                Return Nothing
+                Return New VariableClass With {.VariableType = VARIABLE_TYPE_TYPES.VARIABLE_TYPE_COMMAND}
             End If
             m = Regex.Match(Expression, "^\s*(GETSETTING|PROBEDATA)\(\s*""(.*)""\s*\)\s*$", RegexOptions.IgnoreCase)
             If Not m.Success Then Return Nothing

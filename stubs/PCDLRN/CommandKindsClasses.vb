@@ -34,13 +34,25 @@ Namespace PCDLRN
     Partial Public Class CommentClass
         Implements Comment
 
+        Private ReadOnly _cmds As CommandsClass
         Private ReadOnly _data As CommandData
+        Private _comment As String = ""
 
-        Friend Sub New(data As CommandData)
+        Friend Sub New(cmds As CommandsClass, data As CommandData)
+            _cmds = cmds
             _data = data
         End Sub
 
-        Public Property Comment As String = "" Implements IComment.Comment
+        ''' <summary>Setting it marks the program modified, as other edits do.</summary>
+        Public Property Comment As String Implements IComment.Comment
+            Get
+                Return _comment
+            End Get
+            Set(value As String)
+                _comment = value
+                _cmds.Touch()
+            End Set
+        End Property
 
         Public Property ID As String Implements IComment.ID
             Get

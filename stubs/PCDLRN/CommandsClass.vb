@@ -62,6 +62,7 @@ Namespace PCDLRN
         Friend MasterArm As Boolean
         Friend SlaveArm As Boolean
         Friend TypeDescription As String = ""
+        Friend FeatureType As ENUM_FEATURE_TYPES
         Friend Feature As FeatCmd
         Friend Move As MoveCmdClass
         Friend Dimension As DimensionCmdClass
@@ -212,7 +213,7 @@ Namespace PCDLRN
             If t = MOVE OrElse t = OBTYPE.pcdMOVE_PT Then d.Move = New MoveCmdClass()
             If CommandTypeCodes.IsDimension(t) Then d.Dimension = New DimensionCmdClass(Me, d)
             If CommandTypeCodes.IsAlignment(t) Then d.Alignment = New AlignCmndClass(Me, d)
-            If t = COMMENT_CMD Then d.CommentCmd = New CommentClass(d)
+            If t = COMMENT_CMD Then d.CommentCmd = New CommentClass(Me, d)
             If CommandTypeCodes.IsFlowControl(t) Then d.FlowControl = New FlowControlCmdClass(d)
             If t = OBTYPE.OBTYPE_LDPRB Then d.LoadProbe = New LoadProbeClass()
             If t = ACTIVE_TIP Then d.ActiveTip = New ActiveTipClass()

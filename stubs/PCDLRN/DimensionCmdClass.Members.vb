@@ -15,9 +15,10 @@ Namespace PCDLRN
                 Throw New NotImplementedException()
             End Get
         End Property
+        ''' <summary>Measured − NOMINAL.</summary>
         Public ReadOnly Property Deviation As Double Implements IDimensionCmd.Deviation
             Get
-                Throw New NotImplementedException()
+                Return Measured - NOMINAL
             End Get
         End Property
         Public ReadOnly Property DevAngle As Double Implements IDimensionCmd.DevAngle
@@ -25,24 +26,17 @@ Namespace PCDLRN
                 Throw New NotImplementedException()
             End Get
         End Property
-        Public ReadOnly Property Max As Double Implements IDimensionCmd.Max
-            Get
-                Throw New NotImplementedException()
-            End Get
-        End Property
-        Public ReadOnly Property Measured As Double Implements IDimensionCmd.Measured
-            Get
-                Throw New NotImplementedException()
-            End Get
-        End Property
-        Public ReadOnly Property Min As Double Implements IDimensionCmd.Min
-            Get
-                Throw New NotImplementedException()
-            End Get
-        End Property
+        ''' <summary>Settable on the stand-in (the model measures nothing); the interface reads these only.</summary>
+        Public Property Max As Double Implements IDimensionCmd.Max
+        Public Property Measured As Double Implements IDimensionCmd.Measured
+        Public Property Min As Double Implements IDimensionCmd.Min
+        Public Property AxisLetter As String = "" Implements IDimensionCmd.AxisLetter
+        ''' <summary>How far the deviation lies beyond +Plus (positive) or −Minus (negative); 0 within the tolerance.</summary>
         Public ReadOnly Property OutTol As Double Implements IDimensionCmd.OutTol
             Get
-                Throw New NotImplementedException()
+                If Deviation > Plus Then Return Deviation - Plus
+                If Deviation < -Minus Then Return Deviation + Minus
+                Return 0
             End Get
         End Property
         Public Property Feat1 As String Implements IDimensionCmd.Feat1
@@ -61,11 +55,6 @@ Namespace PCDLRN
         Public Property Profile As ENUM_DIM_PROF_TYPE Implements IDimensionCmd.Profile
         Public Property TruePositionModifier As ENUM_DIM_TP_MODIFIER Implements IDimensionCmd.TruePositionModifier
         Public Property TruePosUseAxis As ENUM_DIM_TP_USE_AXIS Implements IDimensionCmd.TruePosUseAxis
-        Public ReadOnly Property AxisLetter As String Implements IDimensionCmd.AxisLetter
-            Get
-                Throw New NotImplementedException()
-            End Get
-        End Property
         Public ReadOnly Property IsLocationAxis As Boolean Implements IDimensionCmd.IsLocationAxis
             Get
                 Throw New NotImplementedException()

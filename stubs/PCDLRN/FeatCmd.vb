@@ -147,8 +147,12 @@ Namespace PCDLRN
             End Get
         End Property
 
+        ''' <summary>The feature's input feature IDs, in order (GetInputID counts from 1).</summary>
+        Private ReadOnly _inputIDs As New List(Of String)
+
         Public Function AddInputFeat(Value As String) As Boolean
-            Throw New NotImplementedException()
+            _inputIDs.Add(Value)
+            Return True
         End Function
 
         Public Function AddInputFeatures(Value As Object) As Integer
@@ -204,8 +208,10 @@ Namespace PCDLRN
             Throw New NotImplementedException()
         End Function
 
+        ''' <summary>The Value-th input ID (from 1); "" past the end.</summary>
         Public Function GetInputID(Value As Integer) As String
-            Throw New NotImplementedException()
+            If Value < 1 OrElse Value > _inputIDs.Count Then Return ""
+            Return _inputIDs(Value - 1)
         End Function
 
         Public Function GetInputOffset(Value As Integer) As Double
@@ -268,8 +274,11 @@ Namespace PCDLRN
             Throw New NotImplementedException()
         End Function
 
+        ''' <summary>Replaces input Value2 (from 1), or adds it right behind the last one.</summary>
         Public Function SetInputFeat(Value1 As String, Value2 As Integer) As Boolean
-            Throw New NotImplementedException()
+            If Value2 < 1 OrElse Value2 > _inputIDs.Count + 1 Then Return False
+            If Value2 > _inputIDs.Count Then _inputIDs.Add(Value1) Else _inputIDs(Value2 - 1) = Value1
+            Return True
         End Function
 
         Public Function SetInputOffset(Value1 As Integer, Value2 As Double) As Boolean

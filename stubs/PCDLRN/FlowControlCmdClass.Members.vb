@@ -73,11 +73,12 @@ Namespace PCDLRN
         Public Function RemoveSkipNum(index As Integer) As Boolean Implements IFlowControlCmd.RemoveSkipNum
             Throw New NotImplementedException()
         End Function
+        Private _leftSide As String = "", _rightSide As String = ""
         Public Sub SetRightSideOfAssignment(Expression As String) Implements IFlowControlCmd.SetRightSideOfAssignment
-            Throw New NotImplementedException()
+            _rightSide = Expression
         End Sub
         Public Sub SetLeftSideOfAssignment(Expression As String) Implements IFlowControlCmd.SetLeftSideOfAssignment
-            Throw New NotImplementedException()
+            _leftSide = Expression
         End Sub
         Public Function IsValidLeftHandValue(Expression As String) As Boolean Implements IFlowControlCmd.IsValidLeftHandValue
             Throw New NotImplementedException()
@@ -86,10 +87,10 @@ Namespace PCDLRN
             Throw New NotImplementedException()
         End Function
         Public Function GetLeftSideOfExpression() As String Implements IFlowControlCmd.GetLeftSideOfExpression
-            Throw New NotImplementedException()
+            Return _leftSide
         End Function
         Public Function GetRightSideOfExpression() As String Implements IFlowControlCmd.GetRightSideOfExpression
-            Throw New NotImplementedException()
+            Return _rightSide
         End Function
 
     End Class

@@ -10,11 +10,8 @@ Namespace PCDLRN
         Public Property PartGuid As String Implements IPartProgram.PartGuid
         Public Property ExcelFileName As String Implements IPartProgram.ExcelFileName
         Public Property _Name As String Implements IPartProgram._Name
-        Public ReadOnly Property EditWindowTextAll As String Implements IPartProgram.EditWindowTextAll
-            Get
-                Throw New NotImplementedException()
-            End Get
-        End Property
+        ''' <summary>Settable on the stand-in; the interface reads it only.</summary>
+        Public Property EditWindowTextAll As String = "" Implements IPartProgram.EditWindowTextAll
         Public ReadOnly Property CurrentProbeName As String Implements IPartProgram.CurrentProbeName
             Get
                 Throw New NotImplementedException()
@@ -57,9 +54,11 @@ Namespace PCDLRN
         Public Property MarkParentMode As Boolean Implements IPartProgram.MarkParentMode
         Public Property LaserSequentialExecution As Boolean Implements IPartProgram.LaserSequentialExecution
         Public Property ExecutionTimeCalibrationMode As Boolean Implements IPartProgram.ExecutionTimeCalibrationMode
+        Private _editWindow As EditWindowClass
         Public ReadOnly Property EditWindow As EditWindow Implements IPartProgram.EditWindow
             Get
-                Throw New NotImplementedException()
+                If _editWindow Is Nothing Then _editWindow = New EditWindowClass(Me)
+                Return _editWindow
             End Get
         End Property
         Public ReadOnly Property OldBasic As OldBasic Implements IPartProgram.OldBasic
@@ -82,11 +81,8 @@ Namespace PCDLRN
                 Throw New NotImplementedException()
             End Get
         End Property
-        Public ReadOnly Property Units As UNITTYPE Implements IPartProgram.Units
-            Get
-                Throw New NotImplementedException()
-            End Get
-        End Property
+        ''' <summary>As given to PartPrograms.Add.</summary>
+        Public Property Units As UNITTYPE Implements IPartProgram.Units
         Public ReadOnly Property Speed As Integer Implements IPartProgram.Speed
             Get
                 Throw New NotImplementedException()
@@ -112,9 +108,11 @@ Namespace PCDLRN
                 Throw New NotImplementedException()
             End Get
         End Property
+        Private _masterSlaveDlg As MasterSlaveDlgClass
         Public ReadOnly Property MasterSlaveDlg As MasterSlaveDlg Implements IPartProgram.MasterSlaveDlg
             Get
-                Throw New NotImplementedException()
+                If _masterSlaveDlg Is Nothing Then _masterSlaveDlg = New MasterSlaveDlgClass With {.Application = Application, .Parent = Application}
+                Return _masterSlaveDlg
             End Get
         End Property
         Public ReadOnly Property ConnectedToSlave As Boolean Implements IPartProgram.ConnectedToSlave
@@ -176,9 +174,11 @@ Namespace PCDLRN
         Public Property ExcelFileIndex As Integer Implements IPartProgram.ExcelFileIndex
         Public Property ExcelFileMethod As Integer Implements IPartProgram.ExcelFileMethod
         Public Property CNCMachineIndex As Integer Implements IPartProgram.CNCMachineIndex
+        Private _reportWindow As ReportWindowClass
         Public ReadOnly Property ReportWindow As ReportWindow Implements IPartProgram.ReportWindow
             Get
-                Throw New NotImplementedException()
+                If _reportWindow Is Nothing Then _reportWindow = New ReportWindowClass(Me)
+                Return _reportWindow
             End Get
         End Property
         Public ReadOnly Property QuickStart As QuickStart Implements IPartProgram.QuickStart
