@@ -66,9 +66,10 @@ Public Class AnglesBetweenMatricies_New
         b = i_mx.SecondaryAxis.X
         Dim oPntData As New PCDLRN.PointDataClass
 
-        ' a=0 und b=0 => w=90
+        ' a=0 und b=0 => w=+/-90
         If (System.Math.Abs(a) < 0.0000000001) And (System.Math.Abs(b) < 0.0000000001) Then
             w = 1.5707963267948966#
+            If i_mx.TertiaryAxis.X > 0 Then w = -w
             v = 0
             a = i_mx.SecondaryAxis.Y
             b = -i_mx.SecondaryAxis.Z
