@@ -160,8 +160,8 @@ Public Class Cylinder
                 Dim xNewPoint As Point = Math.SOLLETIX.Structures.Point3.IntersectLineLine_New(xCirclePlane, Line)
 
                 If xNewPoint IsNot Nothing Then
-                    ' The lifted point must lie less than Length from its cross-section point.
-                    If (xPoint - xNewPoint).Lenght < Me.Length Then
+                    ' The lifted point must lie less than half the Length from its cross-section point.
+                    If (xPoint - xNewPoint).Lenght < Me.Length / 2 Then
 
                         ' A NaN length marks an unbounded line, so every lifted point is accepted.
                         If Double.IsNaN(Line.Length) Then
