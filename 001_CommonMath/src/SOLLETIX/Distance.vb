@@ -83,8 +83,9 @@ Public Class Distance
             _dA = (P2 - PointDaten2).Lenght
 
         Catch ex As Exception
-            ' On failure, the remaining fields stay 0 and the error is swallowed.
+            ' On failure, the error is shown and passed on to the caller.
             MessageBox.Show(ex.Message, cProcName, MessageBoxButton.OK, MessageBoxImage.Warning)
+            Throw
         End Try
     End Sub
 
