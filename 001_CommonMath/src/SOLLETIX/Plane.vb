@@ -59,7 +59,7 @@ Namespace SOLLETIX
         End Sub
 
         Public Sub New(A As Point, B As Point, C As Point)
-            Dim strMethodenname As String = "ConstClassName - Sub New(A As Point, B As Point, C As Point)"
+            Dim strMethodenname As String = String.Format("{0} - {1}", ConstClassName, "Sub New(A As Point, B As Point, C As Point)")
             Try
                 ' The normal is (B − A) × (C − A) and is not normalized. A(0,0,0), B(2,0,0) and
                 ' C(0,3,0) give (0,0,6). Swapping B and C flips its direction, and collinear
