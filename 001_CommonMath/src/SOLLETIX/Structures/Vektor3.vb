@@ -30,10 +30,11 @@ Partial Public Structure Vektor3
         ScalarProdukt(V1, V2)
         Dim WZ As Double = Double.NaN
         Try
-            WZ = System.Math.Acos(ScalarProdukt(V1, V2) / (Betrag(V1) * Betrag(V2))) * 180 / System.Math.PI
+            Dim q As Double = System.Math.Max(-1.0, System.Math.Min(1.0, ScalarProdukt(V1, V2) / (Betrag(V1) * Betrag(V2))))
+            WZ = System.Math.Acos(q) * 180 / System.Math.PI
 
             ' A zero-length input makes the quotient NaN. Rounding can also push it just outside
-            ' -1..1, which gives NaN too. Both cases return 0.
+            ' -1..1, so it is clamped to that range first. A NaN result returns 0.
             If Double.IsNaN(WZ) Then
                 WZ = 0
             End If
