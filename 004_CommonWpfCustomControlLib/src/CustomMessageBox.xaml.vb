@@ -496,13 +496,13 @@ Partial Public Class CustomMessageBox
             If content.DesiredSize.Height > 0 Then targetHeight = content.DesiredSize.Height
         End If
 
-        ' Eigenständig anzeigen, solange kein geladener Owner vorhanden ist oder die MessageBox kleiner als der Owner ist
+        ' Eigenständig anzeigen, solange kein geladener Owner vorhanden ist oder die MessageBox größer als der Owner ist
         Dim showStandalone As Boolean = True
         If effectiveOwner IsNot Nothing AndAlso effectiveOwner.IsLoaded Then
-            ' The owner is used only when the dialog is at least as wide and as tall as the owner.
-            ' Example: a 400x120 dialog over an 800x600 owner gives True, so it is centred on
-            ' screen and shown in the taskbar.
-            showStandalone = targetWidth < effectiveOwner.ActualWidth OrElse targetHeight < effectiveOwner.ActualHeight
+            ' The owner is used only when the dialog is no wider and no taller than the owner.
+            ' Example: a 400x120 dialog over an 800x600 owner gives False, so it is centred on
+            ' the owner and kept out of the taskbar.
+            showStandalone = targetWidth > effectiveOwner.ActualWidth OrElse targetHeight > effectiveOwner.ActualHeight
         End If
 
         ' - Sonst: Fenster an den Owner binden und darauf zentrieren.
@@ -909,9 +909,9 @@ Partial Public Class CustomMessageBox
 
     Public Shared ReadOnly Property IconInfo As ImageSource
         Get
-            ' Hints run from most to least specific. The last hint "i" matches any cached name
-            ' containing an i, such as "critical.png".
-            Return FirstMatch({"info", "information", "i"})
+            ' Hints run from most to least specific. The single-letter name "i" is looked up
+            ' only as an exact asset name, such as "i.png".
+            Return If(FirstMatch({"info", "information"}), Asset("i"))
         End Get
     End Property
 
