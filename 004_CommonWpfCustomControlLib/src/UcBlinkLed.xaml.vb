@@ -192,6 +192,22 @@ Partial Public Class UcBlinkLed
     ' Costruttore
     Public Sub New()
         InitializeComponent()
+        AddHandler Loaded, AddressOf OnUcBlinkLedLoaded
+        AddHandler Unloaded, AddressOf OnUcBlinkLedUnloaded
+    End Sub
+
+    Private Sub OnUcBlinkLedLoaded(sender As Object, e As RoutedEventArgs)
+        ' Resume the intermediate blink paused by Unloaded.
+        If IsIntermediateBlinkEnabled AndAlso _blinkTimer IsNot Nothing AndAlso Not _blinkTimer.IsEnabled Then
+            _blinkTimer.Start()
+            _isBlinkOn = False
+        End If
+    End Sub
+
+    Private Sub OnUcBlinkLedUnloaded(sender As Object, e As RoutedEventArgs)
+        If _blinkTimer IsNot Nothing Then
+            _blinkTimer.Stop()
+        End If
     End Sub
 
     Public Sub TriggerBlink()
