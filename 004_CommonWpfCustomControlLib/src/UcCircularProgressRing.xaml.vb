@@ -179,9 +179,19 @@ Partial Public Class UcCircularProgressRing
         Dim strokeSize = segmentSize * fillRatio
         Dim gapSize = segmentSize - strokeSize
 
-        Dim dashPattern = New DoubleCollection() From {strokeSize, gapSize}
+        ' The stroke measures dash lengths in multiples of its thickness.
+        Dim unit = GetDashUnit()
+        Dim dashPattern = New DoubleCollection() From {strokeSize / unit, gapSize / unit}
         Me.ring.StrokeDashArray = dashPattern
     End Sub
+
+    Private Function GetDashUnit() As Double
+        Dim thickness = Me.RingThickness
+        If Double.IsNaN(thickness) OrElse Double.IsInfinity(thickness) OrElse thickness <= 0 Then
+            Return 1.0
+        End If
+        Return thickness
+    End Function
 
     ' Start or stop the animation based upon visibility/active state
     Friend Sub UpdateAnimation()
@@ -217,7 +227,11 @@ Partial Public Class UcCircularProgressRing
         End If
 
         Dim segments = Math.Max(1, Me.SegmentCount)
-        Dim fillRatio = Math.Max(0.05, Math.Min(0.95, Me.SegmentFillRatio))
+        Dim fillRatio = Me.SegmentFillRatio
+        If Double.IsNaN(fillRatio) OrElse Double.IsInfinity(fillRatio) Then
+            fillRatio = 0.4
+        End If
+        fillRatio = Math.Max(0.05, Math.Min(0.95, fillRatio))
 
         Dim segmentSize As Double = BaseCircumference / segments
         Dim strokeSize As Double = segmentSize * fillRatio
@@ -256,7 +270,7 @@ Partial Public Class UcCircularProgressRing
                     AndAlso targetPath.Path.Contains("StrokeDashOffset") Then
 
                 animation.From = 0
-                animation.To = totalSize * direction
+                animation.To = totalSize / GetDashUnit() * direction
             End If
 
             If targetName = "spin" _
