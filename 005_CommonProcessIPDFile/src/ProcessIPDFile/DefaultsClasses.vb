@@ -197,6 +197,7 @@ Namespace ProcessIPDFile
                 ' ReDraw comes after every field write, so the command is redrawn once with all
                 ' defaults in place.
                 cmd.ReDraw()
+                res = True
             Catch ex As Exception
                 ' The exception is shown, not rethrown, so the caller gets no exception from this
                 ' method.
@@ -431,6 +432,7 @@ Namespace ProcessIPDFile
 
                 ' ReDraw runs only after the outlier fields, so the redraw shows them too.
                 cmd.ReDraw()
+                res = True
             Catch ex As Exception
                 ' The exception is shown, not rethrown, so the caller gets no exception from this
                 ' method.
@@ -622,6 +624,7 @@ Namespace ProcessIPDFile
                 ' ReDraw comes after every field write, so the command is redrawn once with all
                 ' defaults in place.
                 cmd.ReDraw()
+                res = True
             Catch ex As Exception
                 System.Windows.MessageBox.Show(ex.Message, "PCDAutoSurfacePoint - Write_Defaults()", MessageBoxButton.OK, MessageBoxImage.Exclamation)
             End Try
@@ -778,6 +781,7 @@ Namespace ProcessIPDFile
                 cmd.PutText(OutlierMultiplier, ENUM_FIELD_TYPES.LRN_OUTLIER_MULTIPLIER)
                 ' ReDraw runs last, so the redraw shows every field set above.
                 cmd.ReDraw()
+                res = True
             Catch ex As Exception
                 System.Windows.MessageBox.Show(ex.Message, "PCDAutoSurfacePoint - Write_Defaults()", MessageBoxButton.OK, MessageBoxImage.Exclamation)
             End Try
