@@ -175,6 +175,7 @@ Public Class DefaultsLaserCircleClass : Inherits DefaultsLaserBaseClass
 
             ' The redraw comes after every field, so the display shows the final values.
             cmd.ReDraw()
+            Success = True
         Catch ex As Exception
             MessageBox.Show(ex.Message, "PCDAutoSurfacePoint - Write_Defaults()", MessageBoxButton.OK, MessageBoxImage.Warning)
         End Try
@@ -316,6 +317,7 @@ Public Class DefaultsLaserCylinderClass : Inherits DefaultsLaserBaseClass
             cmd.PutText(Me.OutlierMultiplier, PCDLRN.ENUM_FIELD_TYPES.tziFtmnOuterMultiplier, 0)
 
             cmd.ReDraw()
+            Success = True
         Catch ex As Exception
             MessageBox.Show(ex.Message, "PCDAutoSurfacePoint - Write_Defaults()", MessageBoxButton.OK, MessageBoxImage.Warning)
         End Try
@@ -390,6 +392,7 @@ Public Class DefaultsLaserEdgePointClass : Inherits DefaultsLaserBaseClass
 
 
             cmd.ReDraw()
+            Success = True
         Catch ex As Exception
             MessageBox.Show(ex.Message, "PCDAutoSurfacePoint - Write_Defaults()", MessageBoxButton.OK, MessageBoxImage.Warning)
         End Try
