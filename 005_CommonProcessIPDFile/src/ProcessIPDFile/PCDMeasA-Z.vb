@@ -130,8 +130,8 @@ Namespace ProcessIPDFile
         ''' precede the type-specific ones.
         ''' </summary>
         Public Overridable Function Write_Defaults(ByRef cmd As PCDLRN.Command) As Boolean
-            ' Nothing in this method sets the result to True, so it is False on every path. A
-            ' failed write is reported only through the message box.
+            ' The result is set to True only once every write has completed. A failed write
+            ' is reported through the message box and leaves the result False.
             Write_Defaults = False
 
             Try
@@ -142,7 +142,7 @@ Namespace ProcessIPDFile
                 VarY = cmd.SolveExpression("GETSETTING(""LangStr(YES)"")")
 
                 If Not cmd.IsFeature Then
-                    Debugger.Break()
+                    If Debugger.IsAttached Then Debugger.Break()
                 End If
 
                 ' The field writes that follow go through cmd. Only the AutoMoveDistance2
@@ -150,7 +150,7 @@ Namespace ProcessIPDFile
                 Dim fc As PCDLRN.FeatCmd = cmd.FeatureCommand
 
                 If (fc Is Nothing) Then
-                    Debugger.Break()
+                    If Debugger.IsAttached Then Debugger.Break()
                 End If
 
                 ' Order of the common writes: detail toggle, move-type toggle, move distance
@@ -181,6 +181,7 @@ Namespace ProcessIPDFile
                 ' value is the fixed text NO written as an expression, unlike the subclass
                 ' yes/no fields, which take the localized word as text.
                 cmd.SetExpression("NO", CubitFieldData.ENUM_FIELD_TYPES.FT_AUTOFILL, 0)
+                Write_Defaults = True
 
             Catch ex As Exception
 
@@ -199,7 +200,7 @@ Namespace ProcessIPDFile
         ''' is Nothing, the assignment throws into the message box.
         ''' </summary>
         Public Overridable Function Write_Defaults_AutoMove(ByRef cmd As PCDLRN.Command) As Boolean
-            ' As in Write_Defaults, the result stays False on every path.
+            ' As in Write_Defaults, the result is True only once both writes have completed.
             Write_Defaults_AutoMove = False
 
             Try
@@ -209,6 +210,7 @@ Namespace ProcessIPDFile
                 cmd.SetToggleString(Me.iMove_Type, PCDLRN.ENUM_FIELD_TYPES.FT_AUTO_MOVE, 0)
                 ' Feld Wert schreiben
                 fc.AutoMoveDistance = Me.F_AutoMove
+                Write_Defaults_AutoMove = True
 
             Catch ex As Exception
 
@@ -556,7 +558,7 @@ Namespace ProcessIPDFile
                 ' The base call catches its own errors, shows its own message box and then
                 ' returns normally. A failure in the common fields therefore produces one box,
                 ' and the circle fields below are still written.
-                MyBase.Write_Defaults(cmd) 'Write Common Properties
+                Dim bCommonOk As Boolean = MyBase.Write_Defaults(cmd) 'Write Common Properties
 
                 Dim var As PCDLRN.Variable
                 Dim VarY As PCDLRN.Variable
@@ -631,6 +633,7 @@ Namespace ProcessIPDFile
 
                 ' Kontrolle auf Void (Lücken/Holes) im Merkmalsablauf
                 cmd.SetToggleString(Me.Void_Detect, PCDLRN.ENUM_FIELD_TYPES.FT_VOID_DETECT, 0)
+                Write_Defaults = bCommonOk
 
 
             Catch ex As Exception
@@ -927,7 +930,7 @@ Namespace ProcessIPDFile
                 End If
                 ' As in the circle, a base failure shows its own box, and the edge writes
                 ' below still run.
-                MyBase.Write_Defaults(cmd) 'Write Common Properties
+                Dim bCommonOk As Boolean = MyBase.Write_Defaults(cmd) 'Write Common Properties
 
                 Dim var As PCDLRN.Variable
                 Dim VarY As PCDLRN.Variable
@@ -969,6 +972,7 @@ Namespace ProcessIPDFile
 
                 ' Kontrolle auf Void (Lücken/Holes) im Merkmalsablauf
                 cmd.SetToggleString(Me.Void_Detect, PCDLRN.ENUM_FIELD_TYPES.FT_VOID_DETECT, 0)  '512
+                Write_Defaults = bCommonOk
 
 
             Catch ex As Exception
@@ -1132,7 +1136,7 @@ Namespace ProcessIPDFile
                 End If
                 ' As in the circle, a base failure shows its own box, and the round slot
                 ' writes below still run.
-                MyBase.Write_Defaults(cmd) 'Write Common Properties
+                Dim bCommonOk As Boolean = MyBase.Write_Defaults(cmd) 'Write Common Properties
 
                 ' The COM object is created before any feature field of this type is written.
                 ' TryCast gives Nothing when the created object is not a PointData. That shows
@@ -1209,6 +1213,7 @@ Namespace ProcessIPDFile
                 ' The redraw runs only if every write above succeeded. An exception anywhere
                 ' earlier goes to the catch, and the command is not redrawn.
                 cmd.ReDraw()
+                Write_Defaults = bCommonOk
 
 
             Catch ex As Exception
