@@ -64,6 +64,9 @@ Namespace SharedMethods
 
 		#Region "Methods"
 
+		' Listener added by the last CreateLogFile call of this instance
+		Private _TraceListener As TextWriterTraceListener
+
 		''' <summary>
 		''' Create a logfile
 		''' </summary>
@@ -84,17 +87,23 @@ Namespace SharedMethods
 				Dim _FullName As String = DILogFile.FullName & "\" & Filename
 				' Collapses a doubled separator, e.g. "C:\Logs\" & "\" & "a.log" gives
 				' "C:\Logs\\a.log", then "C:\Logs\a.log".
-				_FullName = _FullName.Replace("\\", "\")
+				_FullName = _FullName.Substring(0, 2) & _FullName.Substring(2).Replace("\\", "\")
 				FILogFile = New FileInfo(_FullName)
 
 				' Create a new file and delete it if it already exists
+				If _TraceListener IsNot Nothing Then
+					Trace.Listeners.Remove(_TraceListener)
+					_TraceListener.Dispose()
+					_TraceListener = Nothing
+				End If
 				If FILogFile.Exists Then FILogFile.Delete()
 
 				Dim MyFileStream As New FileStream(_FullName, FileMode.Create)
 				Dim tl As New TextWriterTraceListener(MyFileStream)
-				' Each call adds another listener to the shared Trace.Listeners, so later Trace
-				' lines go to every file created so far.
+				' Each call replaces this instance's earlier listener in the shared Trace.Listeners;
+				' listeners of other instances stay, so Trace lines also go to their files.
 				Trace.Listeners.Add(tl)
+				_TraceListener = tl
 				Trace.WriteLine("Logfile created")
 				' AutoFlush is set after the first line, so that line reaches the file with the
 				' next write.
