@@ -83,8 +83,9 @@ Public Class ClsSpecialFolder
             ' A capacity of 500 characters leaves room beyond the 260-character MAX_PATH the call
             ' writes at most.
             Dim sPath As New Text.StringBuilder(" ", 500)
-            SHGetSpecialFolderPath(IntPtr.Zero, sPath, cId, False)
-            sElement = sPath.ToString()
+            If SHGetSpecialFolderPath(IntPtr.Zero, sPath, cId, False) <> 0 Then
+                sElement = sPath.ToString()
+            End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "ClsSpecialFolder - GetSpecialFolderLocation()", MessageBoxButton.OK, MessageBoxImage.Exclamation)
         End Try
