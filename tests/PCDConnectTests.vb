@@ -120,6 +120,7 @@ Public Class PCDConnectTests
         Assert.Equal(CommandCategory.Alignment, CommandTypeMapper.GetCommandCategory("ALN"))
         Assert.Equal(CommandCategory.Dimension, CommandTypeMapper.GetCommandCategory("X_LOCATION"))
         Assert.Equal(CommandCategory.FlowControl, CommandTypeMapper.GetCommandCategory("ENDIF"))
+        Assert.Equal(CommandCategory.FlowControl, CommandTypeMapper.GetCommandCategory("ob_endif"))
         Assert.Equal(CommandCategory.Modal, CommandTypeMapper.GetCommandCategory("MOVE"))
         Assert.Equal(CommandCategory.Unknown, CommandTypeMapper.GetCommandCategory(""))
     End Sub

@@ -111,9 +111,9 @@ Public Class CommandTypeMapper
             Return False
         End If
 
-        ' Enum member names must match exactly, including case, in this check.
+        ' Enum member names are matched ignoring case in this check.
         Return _typeMapping.ContainsKey(commandType.Trim()) OrElse
-               [Enum].IsDefined(GetType(OBTYPE), commandType.Trim())
+               [Enum].GetNames(GetType(OBTYPE)).Any(Function(n) String.Equals(n, commandType.Trim(), StringComparison.OrdinalIgnoreCase))
     End Function
 
 
