@@ -119,7 +119,7 @@ Public Class MockCommandCollection
     Public Function GetByType(commandType As String) As List(Of MockCommand)
         ' Whole-string match ignoring case, unlike the substring rule behind IsComment and
         ' IsFeature. "circle" finds "CIRCLE" but not "CIRCLE_2".
-        Return _commands.Where(Function(c) c.TypeString.Equals(commandType, StringComparison.OrdinalIgnoreCase)).ToList()
+        Return _commands.Where(Function(c) String.Equals(c.TypeString, commandType, StringComparison.OrdinalIgnoreCase)).ToList()
     End Function
 
     ''' <summary>
