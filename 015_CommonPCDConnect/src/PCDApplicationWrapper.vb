@@ -38,13 +38,18 @@ Public Class PCDApplicationWrapper
     ''' </summary>
     Public Function ConnectToPCDMIS() As Boolean Implements IPCDApplication.Connect
         Try
-            _pcdApplication = TryCast(GetObject("", "PCDLRN.Application"), Application)
-            If _pcdApplication Is Nothing Then
-                ' This is reached when GetObject returns Nothing or an object that TryCast
-                ' rejects. An exception from GetObject skips this step and goes straight to
-                ' the Catch.
-                _pcdApplication = TryCast(CreateObject("PCDLRN.Application"), Application)
+            Dim running As Application = Nothing
+            Try
+                running = TryCast(GetObject(, "PCDLRN.Application"), Application)
+            Catch
+                ' No running instance is registered.
+            End Try
+            If running Is Nothing Then
+                ' This is reached when no running instance is found, or GetObject returns an
+                ' object that TryCast rejects.
+                running = TryCast(CreateObject("PCDLRN.Application"), Application)
             End If
+            _pcdApplication = running
             Return _pcdApplication IsNot Nothing
         Catch ex As Exception
             ' Only the message is logged, and the exception is not rethrown.
