@@ -60,7 +60,7 @@ Namespace ViewModel
         ''' VM_PCDBlinkLeds stays Nothing.
         ''' </summary>
         Public Sub New(ByRef _BlinkLedPCD As UserControl_BlinkLed, ByRef _BlinkLedPP As UserControl_BlinkLed)
-            Dim Method As String = "NameOf(ViewModel_PCDConnect) - Sub New(LED)"
+            Dim Method As String = $"{NameOf(ViewModel_PCDConnect)} - Sub New(LED)"
             Try
                 Me.BlinkLedPCD = _BlinkLedPCD
                 Me.BlinkLedPP = _BlinkLedPP
