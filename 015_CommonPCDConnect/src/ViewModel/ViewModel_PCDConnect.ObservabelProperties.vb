@@ -464,7 +464,7 @@ Namespace ViewModel
         Private _PCDDefaultMachine As String
 
         ''' <summary>
-        ''' The setter writes PCD.Visible without a check, so PCD must not be Nothing.
+        ''' The setter writes PCD.Visible only when PCD is not Nothing.
         ''' </summary>
         Public Property PCDVisiblityToggle As Boolean                   'Wird sofort in PCD-Mics durchgeführt
             Get
@@ -473,7 +473,7 @@ Namespace ViewModel
                 Return Visible
             End Get
             Set(value As Boolean)
-                PCD.Visible = value
+                If Not PCD Is Nothing Then PCD.Visible = value
                 OnPropertyChanged(NameOf(PCDVisiblityToggle))           'Wofür soll das sein?
             End Set
         End Property
