@@ -198,10 +198,13 @@ Public Class ClsAlignmentCommandWrapper
                     Dim L1 As List(Of String) = ReadFeaturesByType(ENUM_FIELD_TYPES.LEV_FEAT)
                     Dim L2 As List(Of String) = ReadFeaturesByType(ENUM_FIELD_TYPES.ROT_FEAT)
                     Dim L3 As List(Of String) = ReadFeaturesByType(ENUM_FIELD_TYPES.ORIG_FEAT)
-                    ' The order is level, then rotate, then origin features. A list that came
-                    ' back as Nothing because of an error counts as empty, for example two
-                    ' level features, none rotate and one origin give three entries.
-                    _InputFeatures = If(L1, New List(Of String)).Concat(If(L2, New List(Of String))).Concat(If(L3, New List(Of String))).ToList
+                    ' The order is level, then rotate, then origin features, for example two
+                    ' level features, none rotate and one origin give three entries. A list that
+                    ' came back as Nothing because of an error is not cached, so the next read
+                    ' tries again.
+                    If L1 IsNot Nothing AndAlso L2 IsNot Nothing AndAlso L3 IsNot Nothing Then
+                        _InputFeatures = L1.Concat(L2).Concat(L3).ToList
+                    End If
                 End If
             End If
             Return _InputFeatures
