@@ -20,7 +20,7 @@ Public Class ClsAlignmentUid
             cmd = FindCommandAndPositionCursorBehindIt()
 
             While cmd.Type <> PCDLRN.OBTYPE.OB_START_ALIGN
-                cmd.Prev()
+                If Not cmd.Prev() Then Exit While
             End While
 
             If cmd.Type = PCDLRN.OBTYPE.OB_START_ALIGN Then
