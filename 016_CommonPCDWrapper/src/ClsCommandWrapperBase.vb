@@ -39,7 +39,7 @@ Public Class ClsCommandWrapperBase
             Commands = _Commands
             Uid = New UID(_Command, _Commands)
         Catch ex As Exception
-            Dim strProcedure As String = "ConstClassName - Sub New(2)"
+            Dim strProcedure As String = String.Format("{0} - Sub New(2)", ConstClassName)
 
             MessageBox.Show(ex.Message, strProcedure, MessageBoxButton.OK, MessageBoxImage.Exclamation)
         End Try
@@ -63,7 +63,7 @@ Public Class ClsCommandWrapperBase
                 End If
             End If
         Catch ex As Exception
-            Dim strProcedure As String = "ConstClassName - Sub New(1)"
+            Dim strProcedure As String = String.Format("{0} - Sub New(1)", ConstClassName)
 
             MessageBox.Show(ex.Message, strProcedure, MessageBoxButton.OK, MessageBoxImage.Exclamation)
         End Try
