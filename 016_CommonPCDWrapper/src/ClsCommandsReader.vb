@@ -86,7 +86,9 @@ Public Class ClsCommandsReader
 
             Trace.WriteLine($"Main thread: Total time to process {NameOf(ThreadWorkReadAllCommands)} from {_wrapper.NumThreads} threads = {DateHelper.GetFormattedTimeSpan(start)}")
 
-            _wrapper.StatusBarInfo.Message = If(_wrapper.Localize Is Nothing, "Ready", _wrapper.Localize.Activity.Ready)
+            If _wrapper.StatusBarInfo IsNot Nothing Then
+                _wrapper.StatusBarInfo.Message = If(_wrapper.Localize Is Nothing, "Ready", _wrapper.Localize.Activity.Ready)
+            End If
             _AsyncWorker.ReportProgress(100, _wrapper.StatusBarInfo)
 
             _TimeItTake.EndAt = DateHelper.GetFormattedTime()
@@ -99,7 +101,9 @@ Public Class ClsCommandsReader
             ' A count below Cmds.Count means some command was not read, through cancellation or a
             ' missing command. The Cancel flag set by a worker decides which result is reported.
             If _wrapper.UidDictionary.Count <> _wrapper.Cmds.Count Then
-                Stop
+                If System.Diagnostics.Debugger.IsAttached Then
+                    Stop
+                End If
                 Trace.WriteLine($"UidDictionary.Count {_wrapper.UidDictionary.Count} <> Cmds.Count {_wrapper.Cmds.Count}")
 
                 If _DoWorkEventArgs.Cancel = True Then
@@ -281,8 +285,8 @@ Public Class ClsCommandsReader
                     Dim _ClsUID As New ClsUID(_Cmd, _wrapper.Cmds)
 
                     _wrapper.UidDictionary.TryAdd(i, _ClsUID)  'TryAdd() sperrt das Dictionary nur temporär
+                    _Cmd.Next()
                 End If
-                _Cmd.Next()
                 '====================================================
 
                 ' Progress auf Statusbar
