@@ -78,15 +78,16 @@ Public Class ClsCommandsWrapperPCD
             End If
 
             ' Zerlegung in Buchstabenanteil und Zahlenteil(e)
-            Dim regexMatch As Match = regexNumber.Match(strResult)
-            ' Only the first numeric match is used, even if the ID contains several numbers.
+            Dim regexMatches As MatchCollection = regexNumber.Matches(strResult)
+            Dim regexMatch As Match = regexMatches(regexMatches.Count - 1)
+            ' Only the last numeric match is used, even if the ID contains several numbers.
             Dim intResultNumber As Integer = CInt(regexMatch.Value)
 
             ' Wenn Endung erhöhen und interne ID prüfen
             If strResult.EndsWith(regexMatch.Value) Then
-                ' EndsWith compares text, not position. "PLN1_1" has "1" as its first match
-                ' and also ends with "1", so the prefix is "PLN1_" and only the last number
-                ' counts up. An ID that does not end with its first match, such as "A1_B", is
+                ' EndsWith compares text, not position. "PLN1_2" has "2" as its last match
+                ' and also ends with "2", so the prefix is "PLN1_" and only the last number
+                ' counts up. An ID that does not end with its last match, such as "A1_B", is
                 ' returned upper-cased without any further check.
                 Dim strPrefix As String = strResult.Substring(0, strResult.Length - regexMatch.Value.Length)
                 ' Example: with PNT12 and PNT13 taken, "PNT12" gives "PNT14". "PNT007"
