@@ -80,9 +80,9 @@ Public Class ClsCommentWrapper
             Return $"{uid.ToString}{Environment.NewLine}{Comment}"
 
         ElseIf Not String.IsNullOrEmpty(Me.ID) Then
-            Return $"{ID} {Me.Command.Type}"
+            Return ID
         Else
-            Return CStr(Me.Command.Type)
+            Return MyBase.ToString()
         End If
     End Function
 
