@@ -116,7 +116,7 @@ Public Class ClsDimensionCommandWrapperNew
             End If
 
         Else
-            Return Me.DimensionCmd.ToString()
+            Return MyBase.ToString()
         End If
 
 
