@@ -39,7 +39,7 @@ Public Class ClsDimensionUid
             Dim PoorMan1 As ClsCommandWrapper = Nothing
 
             ' Scans at most 20 commands ahead for the first start-do. If none is found, the second
-            ' scan starts from the last command visited.
+            ' scan is skipped.
             For iCount As Int32 = 1 To 20
 
                 obcmd.[Next]()
@@ -54,7 +54,7 @@ Public Class ClsDimensionUid
             '############################################################################
             Dim PoorMan2 As ClsCommandWrapper = Nothing
 
-            If PoorMan1 IsNot Nothing Then
+            If PoorMan1 IsNot Nothing AndAlso PoorMan1.Type = PCDLRN.OBTYPE.OB_START_DO Then
                 obcmd = PoorMan1.Command
 
                 ' Same limited scan, this time for the next start-do.
@@ -76,7 +76,7 @@ Public Class ClsDimensionUid
             Dim Last As ClsUID = Nothing
             Dim EndIfCount As Int32 = 0
 
-            If PoorMan2 IsNot Nothing Then
+            If PoorMan2 IsNot Nothing AndAlso PoorMan2.Type = PCDLRN.OBTYPE.OB_START_DO Then
                 obcmd = PoorMan2.Command
 
                 ' Walks at most 20 commands. It stops at an end-do, at the second unlabelled
@@ -112,7 +112,7 @@ Public Class ClsDimensionUid
 
                                 Case Else
                                     ' Any other description halts in an attached debugger.
-                                    System.Diagnostics.Debugger.Break()
+                                    If System.Diagnostics.Debugger.IsAttached Then System.Diagnostics.Debugger.Break()
 
                             End Select
                         End If
