@@ -118,7 +118,7 @@ Public Class ClsFixIncompleteUidDictionary
                 LastIndex = LastIndex + 1
                 ' Keys are taken as 1-based positions in Cmds. With keys {1, 2, 5}, LastIndex
                 ' reaches 3 at key 5, so commands 3 and 4 are built and LastIndex ends at 5.
-                ' Positions after the highest key are never filled.
+                ' Positions after the highest key are filled after this loop.
                 While LastIndex < pair.Key
                     Dim Cmd As PCDLRN.Command = Cmds.Item(LastIndex)
                     Dim uidItem As New ClsUID(Cmd)
@@ -128,8 +128,15 @@ Public Class ClsFixIncompleteUidDictionary
 
             Next
 
+            While LastIndex < Cmds.Count
+                LastIndex = LastIndex + 1
+                Dim Cmd As PCDLRN.Command = Cmds.Item(LastIndex)
+                Dim uidItem As New ClsUID(Cmd)
+                MissingItemsDictionary.Add(LastIndex, uidItem)
+            End While
+
             Trace.WriteLine($"{MethodName} Time to Browse the UidDictionary = {DateHelper.GetFormattedTimeSpan(LoopTime)}")
-            ' Every missing key lies strictly between two existing keys, so ToDictionary never
+            ' Every missing key lies outside the existing keys, so ToDictionary never
             ' meets a duplicate key here.
             _FixUidDictionary = UidDictionary.Union(MissingItemsDictionary).ToDictionary(Function(d) d.Key, Function(d) d.Value)
 
