@@ -26,8 +26,8 @@ Public Class ClsGroup
 
     ' new contructor that creates a new group with ID _ID, and positions the cursor behind the group start command
     Public Sub New(_cmd As PCDLRN.Command, _cmds As PCDLRN.Commands, _ID As String)
-        ' Errors are only shown in a message box, so a failed constructor still returns an
-        ' object whose ID, Cmds or uids may be Nothing.
+        ' Errors are shown in a message box and then passed on to the caller, so no
+        ' half-built object is returned.
         Try
             Me.ID = _ID
             Me.Cmds = _cmds
@@ -49,6 +49,7 @@ Public Class ClsGroup
         Catch ex As Exception
             Dim fn As String = String.Format("{0} - {1}()", ConstClassName, "Sub New")
             MessageBox.Show(ex.Message, fn, MessageBoxButton.OK, MessageBoxImage.Exclamation)
+            Throw
         End Try
     End Sub
     ' new contructor that connects with an existing group starting at _StartGroupUid
