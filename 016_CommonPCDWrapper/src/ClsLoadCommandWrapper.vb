@@ -106,19 +106,20 @@ Partial Public Class ClsLoadCommandWrapper
             Runtime.InteropServices.Marshal.FinalReleaseComObject(Probes)
             GC.Collect(2)
             GC.WaitForPendingFinalizers()
-            Dim Commands As Commands = CommandNewLoadProbe.Parent
             If CommandNewLoadProbe IsNot Nothing Then
+                Dim Commands As Commands = CommandNewLoadProbe.Parent
                 CommandNewLoadProbe.Remove()
-            End If
-            ' After the load command is removed, the command that is now current is removed as
-            ' well if it is an active tip.
-            Dim Command As Command = Commands.CurrentCommand
-            If Command.IsActiveTip Then
-                Command.Remove()
+                ' After the load command is removed, the command that is now current is removed as
+                ' well if it is an active tip.
+                Dim Command As Command = Commands.CurrentCommand
+                If Command.IsActiveTip Then
+                    Command.Remove()
+                End If
             End If
             Trace.WriteLine(String.Format("{0} - {1}", Caption, "Remove"))
             ' The flag is cleared only on the success path, so after an exception it stays True.
             IsInProbeDialogOpenOperation = False
+            ret = True
         Catch ex As Exception
             MessageBox.Show(ex.Message, Caption, MessageBoxButton.OK, MessageBoxImage.Warning)
         End Try
@@ -176,16 +177,20 @@ Partial Public Class ClsLoadCommandWrapper
             If ToggleArmEnvironment() Then
                 Commands.InsertionPointAfter(Commands.LastCommand)
                 Dim cmd As Command = Commands.Add(OBTYPE.OBTYPE_LDPRB, True)
-                cmd.LoadProbeCommand.FileName = FileName
-                Dim Probes As Probes = Pp.Probes
-                Dim ProbeItem As probe = Probes.Item(FileName)
-                Dim WProbes As ClsProbesWrapper = New ClsProbesWrapper(Probes)
-                Runtime.InteropServices.Marshal.FinalReleaseComObject(ProbeItem)
-                GC.Collect(2)
-                GC.Collect(2, GCCollectionMode.Forced, True)
-                GC.WaitForPendingFinalizers()
-                WProbes.CancelChanges()
-                cmd.Remove()
+                Try
+                    cmd.LoadProbeCommand.FileName = FileName
+                    Dim Probes As Probes = Pp.Probes
+                    Dim ProbeItem As probe = Probes.Item(FileName)
+                    Dim WProbes As ClsProbesWrapper = New ClsProbesWrapper(Probes)
+                    Runtime.InteropServices.Marshal.FinalReleaseComObject(ProbeItem)
+                    GC.Collect(2)
+                    GC.Collect(2, GCCollectionMode.Forced, True)
+                    GC.WaitForPendingFinalizers()
+                    WProbes.CancelChanges()
+                Finally
+                    cmd.Remove()
+                End Try
+                ret = True
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, Caption, MessageBoxButton.OK, MessageBoxImage.Warning)
