@@ -1146,7 +1146,7 @@ Partial Public Class ClsPPWrapper
         _ClsPPWrapper.PP = _MeasurementRoutine
         ' Full names are compared with String.Equals, which is ordinal and case-sensitive, so the
         ' names must match exactly to mark this routine as active.
-        If String.Equals(CType(_ClsPPWrapper.PCD, PCDLRN.IApplication).ActivePartProgram.FullName, CType(_MeasurementRoutine, PCDLRN.IPartProgram).FullName) Then
+        If String.Equals(CType(_ClsPPWrapper.PCD, PCDLRN.IApplication).ActivePartProgram?.FullName, CType(_MeasurementRoutine, PCDLRN.IPartProgram).FullName) Then
             _ClsPPWrapper.IsActivePartProgram = True
         End If
         ' When False, WrappedCommands and LCVWrappedCommands stay Nothing until InitAsync is

@@ -74,17 +74,17 @@ Public Class ClsPPsWrapper
     Public ReadOnly Property ActiveWrappedPP() As ClsPPWrapper
         Get
             ' *** CHECK IF WRAPPED POSSIBLE
-            If Not Me._ActiveWrappedPP Is Nothing Then
-                Return Me._ActiveWrappedPP
-            ElseIf Not Me.WrappedPPList Is Nothing Then
-                Dim ActiveFullName As String = Me.PartPrograms.Application.ActivePartProgram.FullName
+            If Not Me.PartPrograms Is Nothing AndAlso Not Me.WrappedPPList Is Nothing Then
+                Dim ActivePP As PCDLRN.PartProgram = Me.PartPrograms.Application.ActivePartProgram
+                If ActivePP Is Nothing Then Return Nothing
+                Dim ActiveFullName As String = ActivePP.FullName
                 ' SingleOrDefault gives Nothing when no wrapper matches and throws when two share
-                ' the active FullName. The result is cached, so later changes of the active
-                ' program are not seen.
+                ' the active FullName. The result is looked up again on each read, so later
+                ' changes of the active program are seen.
                 Me._ActiveWrappedPP = (From x In Me.WrappedPPList Where String.Equals(x.FullName, ActiveFullName)).SingleOrDefault
                 Return Me._ActiveWrappedPP
             Else
-                Return Nothing
+                Return Me._ActiveWrappedPP
             End If
         End Get
     End Property
@@ -238,14 +238,26 @@ Public Class ClsPPsWrapper
     Public Overloads Function Remove(ByVal NameorNum As Object) As Boolean Implements PCDLRN.IPartPrograms.Remove
         Dim Method As String = String.Format("{0} - {1}", ConstClassName, "Remove")
         Try
-            ' The exact type is compared, so a subclass of ClsPPWrapper is ignored and True is
-            ' still returned.
+            ' The exact type is compared, so a subclass of ClsPPWrapper is passed on to
+            ' PartPrograms.Item as a name or index.
             If NameorNum.GetType Is GetType(ClsPPWrapper) Then
                 Dim PP As PCDLRN.PartProgram = TryCast(NameorNum, ClsPPWrapper).PP
                 PP.Close()
-                ' The wrapper leaves WrappedPPList only; it stays in this collection and in
+                ' The wrapper leaves WrappedPPList and this collection; it stays in
                 ' AllWrappedCommands.
                 Me.WrappedPPList.Remove(TryCast(NameorNum, ClsPPWrapper))
+                MyBase.Remove(TryCast(NameorNum, ClsPPWrapper))
+            ElseIf Not Me.PartPrograms Is Nothing Then
+                Dim PP As PCDLRN.PartProgram = Me.PartPrograms.Item(NameorNum)
+                If PP Is Nothing Then Return False
+                Dim WPP As ClsPPWrapper = (From x In Me Where String.Equals(x.FullName, PP.FullName)).FirstOrDefault
+                PP.Close()
+                If Not WPP Is Nothing Then
+                    Me.WrappedPPList?.Remove(WPP)
+                    MyBase.Remove(WPP)
+                End If
+            Else
+                Return False
             End If
             Return True
         Catch ex As Exception
@@ -272,9 +284,10 @@ Public Class ClsPPsWrapper
 
         ' *** FILL 
         _WPP.WParent = Me
-        ' The wrapper goes only into WrappedPPList, not into this collection, so loops over Me, as
-        ' in FindFeatureByID and IsGoodToExport, do not see it.
+        ' The wrapper goes into WrappedPPList and into this collection, so loops over Me, as
+        ' in FindFeatureByID and IsGoodToExport, see it.
         Me.WrappedPPList.Add(_WPP)
+        MyBase.Add(_WPP)
 
         Return _PP
     End Function
@@ -390,7 +403,7 @@ Public Class ClsPPsWrapper
             ' ClsPPsWrapper, ends in the message box below and a False result.
             PPs = DirectCast(PPs, PCDLRN.PartPrograms)
             Me.WrappedPPList = New List(Of ClsPPWrapper)
-            Dim ActiveFullName As String = PPs.Parent.ActivePartProgram.FullName
+            Dim ActiveFullName As String = If(PPs.Parent.ActivePartProgram Is Nothing, Nothing, PPs.Parent.ActivePartProgram.FullName)
 
             ' *** ACTIVE PART PROGRAM FIRST
             If Not PPs.Parent.ActivePartProgram Is Nothing Then

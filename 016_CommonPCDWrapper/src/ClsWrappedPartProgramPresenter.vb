@@ -74,7 +74,7 @@ Public Class ClsWrappedPartProgramPresenter
             ' Checked first so the active program is reported as active even when its edit
             ' window text is empty. The full names are compared ordinally and
             ' case-sensitively. A Nothing anywhere in the PP.Parent.Parent chain throws here.
-            If String.Equals((wrappedPartProgramm.PP.Parent.Parent.ActivePartProgram.FullName), wrappedPartProgramm.FullName) Then
+            If String.Equals((wrappedPartProgramm.PP.Parent.Parent.ActivePartProgram?.FullName), wrappedPartProgramm.FullName) Then
                 Return ENUM_STATUS.ActivePartProgram
             ElseIf String.IsNullOrEmpty(wrappedPartProgramm.EditWindowTextAll) Then
                 Return ENUM_STATUS.AttachedPartProgram
