@@ -489,6 +489,7 @@ Public Class ClsProbeWrapper
             Me.Probes.Parent.RefreshPart()
 
             Me.Probes.SaveChanges()
+            SaveChanges = True
             ' FinalReleaseComObject returns 0 once the runtime callable wrapper's count
             ' reaches zero. From then on Me.Probes, and with it Pp and Cmds, throw until
             ' Probes is assigned again.
