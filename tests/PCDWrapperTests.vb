@@ -83,6 +83,10 @@ Public Class PCDWrapperTests
         Assert.True(uid.Remove())
         Assert.Null(uid.FindCommandFromUid())
         Assert.False(uid.Remove())
+        ' A uid whose command is not found has no alignment or dimension view.
+        Dim ghost As New ClsUID(-7, -7) With {.Cmds = cmds}
+        Assert.Null(ghost.AlignmentUid)
+        Assert.Null(ghost.DimensionUid)
     End Sub
 
     <Fact>

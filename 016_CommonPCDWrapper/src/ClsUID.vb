@@ -38,7 +38,7 @@ Public Class ClsUID
         Get
             ' Reading Cmd in the condition fills _Cmd, which is then handed to the alignment
             ' uid.
-            If _AlignmentUid Is Nothing AndAlso Cmd.IsAlignment Then
+            If _AlignmentUid Is Nothing AndAlso Cmd IsNot Nothing AndAlso Cmd.IsAlignment Then
                 _AlignmentUid = New Common.PCDWrapper.ClsAlignmentUid(Me._Cmd, Me.Cmds)
             End If
             Return _AlignmentUid
@@ -48,7 +48,7 @@ Public Class ClsUID
     <Xceed.Wpf.Toolkit.PropertyGrid.Attributes.ExpandableObject()>
     Public ReadOnly Property DimensionUid() As Common.PCDWrapper.ClsDimensionUid
         Get
-            If _DimensionUid Is Nothing AndAlso Cmd.IsDimension Then
+            If _DimensionUid Is Nothing AndAlso Cmd IsNot Nothing AndAlso Cmd.IsDimension Then
                 _DimensionUid = New Common.PCDWrapper.ClsDimensionUid(Me._Cmd, Me.Cmds)
             End If
             Return _DimensionUid
