@@ -29,6 +29,9 @@ Public Class PCDWrapperTests
         Dim pd As PCDLRN.PointData = CreateObject("PCDLRN.PointData")
         pd.XYZ(-0.70710678, 0.70710678, 0)
         Assert.Equal(" -0.7071068  0.7071068  0.0000000", New ClsPCDVectorData(pd).ToString())
+        ' A plain PointData set through the variable interface is wrapped.
+        Dim v As New ClsVariableWrapper With {.PointValue = pd}
+        Assert.Equal(0.70710678, v.PointValue.Y)
     End Sub
 
     <Fact>

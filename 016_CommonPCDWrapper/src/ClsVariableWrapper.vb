@@ -161,7 +161,9 @@ Public Class ClsVariableWrapper
             Return _PointValue
         End Get
         Set(value As PointData)
-            _PointValue = value
+            Dim wrapped As ClsPCDPointDataWrapper = TryCast(value, ClsPCDPointDataWrapper)
+            If wrapped Is Nothing AndAlso value IsNot Nothing Then wrapped = New ClsPCDPointDataWrapper(value)
+            _PointValue = wrapped
             OnPropertyChanged(NameOf(PointValue))
         End Set
     End Property
