@@ -297,6 +297,14 @@ Public Class ClsWrapperCADPolyLinesOnSurface
             ' narrow the result.
             LCV_AllCADPoints.Filter = Nothing ' ✅ Filter zurücksetzen
 
+            ' Handles, circle marks and D2 from an earlier run are cleared so they do not form
+            ' circles again.
+            For Each CadPoint In Me.AllCADPoints
+                CadPoint.CADHandle = Nothing
+                CadPoint.D2 = Double.NaN
+                CadPoint.CADPointAttribute = ClsWrapperCadPointOnSurface.ENUM_CADPOINT_ATTRIBUTE.UNDEFINED
+            Next
+
             Trace.WriteLine(MethodeName)
             Trace.WriteLine($"Point = {_Point} Vector = {_Vector} Lenght = {_Lenght}")
 
@@ -316,7 +324,7 @@ Public Class ClsWrapperCADPolyLinesOnSurface
             GetCircleSegments()
 
 
-            If Me.DictionaryOfCircles.Count <> 2 AndAlso Me.CADCirclesDictionary.Count <> 2 Then Throw New Exception("DictionaryOfCircles.Count <> 2 OrElse CADCirclesDictionary.Count <> 2")
+            If Me.DictionaryOfCircles.Count <> 2 OrElse Me.CADCirclesDictionary.Count <> 2 Then Throw New Exception("DictionaryOfCircles.Count <> 2 OrElse CADCirclesDictionary.Count <> 2")
 
             ' Sortiere nach Radius (aufsteigend)
             Me.CADCirclesDictionary = Me.CADCirclesDictionary.OrderBy(Function(kvp) kvp.Value.Radius).ToDictionary(Function(kvp) kvp.Key, Function(kvp) kvp.Value)
