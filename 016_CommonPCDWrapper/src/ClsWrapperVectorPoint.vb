@@ -34,7 +34,7 @@ Public Class Point
     End Sub
 
     Public Overrides Function ToString() As String
-        Return String.Format("XYZ ({0,10:0.0000},{1,10:0.0000},{2,10:0.0000}))", X, Y, Z)
+        Return String.Format("XYZ ({0,10:0.0000},{1,10:0.0000},{2,10:0.0000})", X, Y, Z)
     End Function
 
     ''' <summary>
@@ -143,7 +143,7 @@ Public Class Vector
     End Sub
 
     Public Overrides Function ToString() As String
-        Return String.Format("IJK ({0,10:0.0000000},{1,10:0.0000000},{2,10:0.0000000}))", IJK.I, IJK.J, IJK.K)
+        Return String.Format("IJK ({0,10:0.0000000},{1,10:0.0000000},{2,10:0.0000000})", IJK.I, IJK.J, IJK.K)
     End Function
 
 #End Region 'Methoden
