@@ -135,8 +135,8 @@ Namespace ProcessIPDFile
             End Set
         End Property
         ''' <summary>
-        ''' The result is always False, whether or not the writes succeed. A failure shows only as a
-        ''' warning box and is never raised to the caller.
+        ''' The result is True once every write has completed. A failure shows only as a warning box,
+        ''' gives False and is never raised to the caller.
         ''' </summary>
         Public Overrides Function Write_Defaults(ByRef cmd As Command) As Boolean
             Dim bReturn As Boolean = False
@@ -149,7 +149,7 @@ Namespace ProcessIPDFile
                 If cmd Is Nothing Then
                     Throw New System.Exception("Write_Defaults - Cmd is Nothing")
                 End If
-                MyBase.Write_Defaults(cmd)
+                Dim bCommonOk As Boolean = MyBase.Write_Defaults(cmd)
 
                 ' The yes and no words come from the running software's language setting, so the
                 ' text written matches its current language.
@@ -198,6 +198,7 @@ Namespace ProcessIPDFile
                 feat_cmd.CornerRadius = F_Corner_Radius
 
                 cmd.SetToggleString(Void_Detect, CType(512, PCDLRN.ENUM_FIELD_TYPES), 0)
+                bReturn = bCommonOk
             Catch ex As Exception
                 ' The first failing call stops all later writes, while fields already written keep
                 ' their new values.

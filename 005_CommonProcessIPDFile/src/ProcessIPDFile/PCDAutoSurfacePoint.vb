@@ -59,7 +59,8 @@ Namespace ProcessIPDFile
         End Property
 
         ''' <summary>
-        ''' Always returns False. Errors, including a missing command, appear only as a warning box.
+        ''' True once every write has completed. Errors, including a missing command, appear only as a
+        ''' warning box and give False.
         ''' </summary>
         Public Overrides Function Write_Defaults(ByRef cmd As Command) As Boolean
             Dim bReturn As Boolean = False
@@ -68,7 +69,7 @@ Namespace ProcessIPDFile
                 If cmd Is Nothing Then
                     Throw New System.Exception("Write_Defaults - Cmd is Nothing")
                 End If
-                MyBase.Write_Defaults(cmd)
+                Dim bCommonOk As Boolean = MyBase.Write_Defaults(cmd)
                 feat_cmd = cmd.FeatureCommand
                 cmd.SetToggleString(Snap_Type, CType(43, PCDLRN.ENUM_FIELD_TYPES), 0)
                 feat_cmd.PermHits = Perm_Hits
@@ -82,6 +83,7 @@ Namespace ProcessIPDFile
                 ' This sits inside the Try, so the redraw is skipped whenever an earlier write
                 ' throws.
                 cmd.ReDraw()
+                bReturn = bCommonOk
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "PCDAutoSurfacePoint - Write_Defaults()", MessageBoxButton.OK, MessageBoxImage.Warning)
             End Try
