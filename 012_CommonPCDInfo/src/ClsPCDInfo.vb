@@ -122,7 +122,7 @@ Public Class ClsPCDInfo
     ''' </summary>
     ''' <param name="sExecutable">The s executable.</param>
     Public Sub New(ByVal sExecutable As String)
-        Dim ConstClassName As String = "ConstClassName - Sub New(1)"
+        Dim ConstClassName As String = $"{NameOf(ClsPCDInfo)} - Sub New(1)"
         Try
             ' Nimm die übergebene PCDLRN.exe.
             _PcdExecutable = sExecutable
@@ -142,7 +142,7 @@ Public Class ClsPCDInfo
     ''' </summary>
     ''' <param name="PCDVersions"></param>
     Public Sub New(ByRef PCDVersions As ObservableCollection(Of ClsPCDInfo))
-        Dim ConstClassName As String = "ConstClassName - Sub New(2)"
+        Dim ConstClassName As String = $"{NameOf(ClsPCDInfo)} - Sub New(2)"
         Try
             ' The collection is kept by reference, so versions added by a later scan appear in the
             ' caller's collection. This constructor looks up no executable, so PcdFileVersionInfo

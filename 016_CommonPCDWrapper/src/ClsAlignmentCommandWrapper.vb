@@ -91,7 +91,7 @@ Public Class ClsAlignmentCommandWrapper
     Private _uid As ClsUID
 
     Public Sub New(ByRef _uid As ClsUID)
-        Dim ConstSubName As String = "NameOf(ClsAlignmentCommandWrapper) - Sub New(1)"
+        Dim ConstSubName As String = $"{NameOf(ClsAlignmentCommandWrapper)} - Sub New(1)"
         Try
             Me.uid = _uid
             ' Only iterative alignments get attributes. For every other type,
@@ -110,7 +110,7 @@ Public Class ClsAlignmentCommandWrapper
     End Sub
 
     Public Sub New(ByRef _cmd As PCDLRN.Command)
-        Dim ConstSubName As String = "ConstClassName - Sub New(2)"
+        Dim ConstSubName As String = String.Format("{0} - Sub New(2)", ConstClassName)
         Try
             Me.uid = New ClsUID(_cmd)
             If Me.uid.Cmd.Type = OBTYPE.ITERATALIGN_CMD Then

@@ -41,7 +41,7 @@ Public Class ClsCommandWrapper
         Catch ex As Exception
             ' Errors are shown as a warning dialog instead of being rethrown, so the object is
             ' always constructed, possibly with only part of its flags set.
-            MessageBox.Show(ex.Message, "ConstClassName - Sub New(1)", MessageBoxButton.OK, MessageBoxImage.Warning)
+            MessageBox.Show(ex.Message, String.Format("{0} - Sub New(1)", ConstClassName), MessageBoxButton.OK, MessageBoxImage.Warning)
         End Try
     End Sub
 
@@ -57,7 +57,7 @@ Public Class ClsCommandWrapper
             End If
             InitWrappedCommand(Cmd)
         Catch ex As Exception
-            MessageBox.Show(ex.Message, "ConstClassName - Sub New(2)", MessageBoxButton.OK, MessageBoxImage.Warning)
+            MessageBox.Show(ex.Message, String.Format("{0} - Sub New(2)", ConstClassName), MessageBoxButton.OK, MessageBoxImage.Warning)
         End Try
     End Sub
 
@@ -90,7 +90,7 @@ Public Class ClsCommandWrapper
                 InitWrappedCommandFromSnapshot(_Snapshot)
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message, "ConstClassName - Sub New( snapshot )", MessageBoxButton.OK, MessageBoxImage.Warning)
+            MessageBox.Show(ex.Message, String.Format("{0} - Sub New( snapshot )", ConstClassName), MessageBoxButton.OK, MessageBoxImage.Warning)
         End Try
     End Sub
 

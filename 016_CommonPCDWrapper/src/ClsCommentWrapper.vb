@@ -30,7 +30,7 @@ Public Class ClsCommentWrapper
     End Sub
 
     Public Sub New(ByVal _uid As UID)
-        Dim strProcedure As String = "NameOf(ClsCommentWrapper) - Sub New(ByVal _uid As oUID)"
+        Dim strProcedure As String = $"{NameOf(ClsCommentWrapper)} - Sub New(ByVal _uid As oUID)"
 
         Try
             Me.uid = _uid

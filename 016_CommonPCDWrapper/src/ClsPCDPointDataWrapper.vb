@@ -37,7 +37,7 @@ Public Class ClsPCDPointDataWrapper
             PointData.Z = Z
 
         Catch ex As Exception
-            Dim MethodeBase As String = "ConstClassName - Sub New(X,Y,Z)"
+            Dim MethodeBase As String = String.Format("{0} - Sub New(X,Y,Z)", ConstClassName)
             System.Windows.MessageBox.Show(ex.Message, MethodeBase, System.Windows.MessageBoxButton.OK, System.Windows.MessageBoxImage.Exclamation)
         End Try
     End Sub

@@ -37,7 +37,7 @@ Partial Public Class ClsPPWrapper
     ''' An exception is only shown, so the object exists afterwards even if PP could not be set.
     ''' </summary>
     Public Sub New(ByVal _MeasurementRoutine As PCDLRN.IPartProgram)
-        Const ConstFunctionName As String = "ConstClassName - Sub New(1)"
+        Const ConstFunctionName As String = ConstClassName & " - Sub New(1)"
         Try
             Me.PP = _MeasurementRoutine
 
@@ -48,7 +48,7 @@ Partial Public Class ClsPPWrapper
     ''' <param name="_Parent">Das zugeh?rige Parent-PP-Objekt</param>
     Public Sub New(ByVal _MeasurementRoutine As PCDLRN.IPartProgram,
                    ByVal _Parent As ClsPPsWrapper)
-        Const ConstFunctionName As String = "ConstClassName - Sub New(2)"
+        Const ConstFunctionName As String = ConstClassName & " - Sub New(2)"
         Try
             Me.PP = _MeasurementRoutine
             Me.WParent = _Parent

@@ -38,7 +38,7 @@ Public Class ClsUidBase
       _Cmds = _cmd.Parent
       Call IntitializeClass(_cmd)
     Catch ex As Exception
-      Dim strTitle As String = "ConstClassName - Sub New(1)"
+      Dim strTitle As String = String.Format("{0} - Sub New(1)", ConstClassName)
       MessageBox.Show(ex.Message, strTitle, MessageBoxButton.OK, MessageBoxImage.Warning)
     End Try
   End Sub
@@ -50,7 +50,7 @@ Public Class ClsUidBase
       _Cmds = _commmands
       Call IntitializeClass(_cmd)
     Catch ex As Exception
-      Dim strTitle As String = "ConstClassName - Sub New(1)"
+      Dim strTitle As String = String.Format("{0} - Sub New(1)", ConstClassName)
       MessageBox.Show(ex.Message, strTitle, MessageBoxButton.OK, MessageBoxImage.Warning)
     End Try
   End Sub

@@ -20,7 +20,7 @@ Public Class ClsVariableWrapper
     End Sub
 
     Public Sub New(ByRef _Variable As PCDLRN.Variable)
-        Dim MethodName As String = "NameOf(ClsVariableWrapper) - Sun New()"
+        Dim MethodName As String = $"{NameOf(ClsVariableWrapper)} - Sun New()"
         Try
             ' A Nothing variable leaves the instance in the same state as the empty
             ' constructor.

@@ -423,7 +423,7 @@ Namespace AvalonDock.ViewModel
                 Task.Factory.StartNew(Function(stateObj)
                                           Dim result As String = String.Empty ' store the loaded Xml layout
 
-                                          functionName = "ConstClassName - Task.Factory.StartNew(Function(stateObj)...)"
+                                          functionName = String.Format("{0} - Task.Factory.StartNew(Function(stateObj)...)", ConstClassName)
                                           Try
                                               Trace.WriteLine(functionName)
 
@@ -447,7 +447,7 @@ Namespace AvalonDock.ViewModel
                                           End Try
                                           Return result
                                       End Function, Nothing).ContinueWith(Sub(ant)
-                                                                              functionName = "ConstClassName - .ContinueWith(Sub(ant)...)"
+                                                                              functionName = String.Format("{0} - .ContinueWith(Sub(ant)...)", ConstClassName)
                                                                               Try
                                                                                   Trace.WriteLine(functionName)
 
