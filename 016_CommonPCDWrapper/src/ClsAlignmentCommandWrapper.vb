@@ -154,6 +154,7 @@ Public Class ClsAlignmentCommandWrapper
 
     Public Overrides Function ToString() As String
         Dim res As String
+        If Me.uid Is Nothing Then Return MyBase.ToString()
         ' Shows "None" when the ID is empty, followed by the command type and the Lo and Hi
         ' parts of the uid.
         res = String.Format("{0} - {1}, ({2},{3})", IIf(String.IsNullOrEmpty(Me.ID), "None", Me.ID), Me.Command.Type, Me.uid.Lo, Me.uid.Hi)

@@ -606,10 +606,8 @@ Public Class ClsCommandWrapper
     Public Overrides Function ToString() As String
         If Me.Uid IsNot Nothing Then
             Return Uid.ToString
-        ElseIf Not String.IsNullOrEmpty(ID) Then
-            Return String.Format(System.Globalization.CultureInfo.CurrentCulture, "{0}", ID)
         Else
-            Return Me.Type.ToString
+            Return MyBase.ToString()
         End If
     End Function
 

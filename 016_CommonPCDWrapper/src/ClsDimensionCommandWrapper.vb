@@ -48,19 +48,14 @@ Public Class ClsDimensionCommandWrapper
 
 #Region "Override"
     ''' <summary>
-    ''' Display order is the Uid when one was given, then a non-empty dimension ID, then the
-    ''' command's own ToString. A wrapper whose ID is later set to an empty string switches to
-    ''' the last form.
+    ''' The Uid when one was given, else the type name: without a Uid no command can be looked
+    ''' up.
     ''' </summary>
     Overrides Function ToString() As String
         If Uid IsNot Nothing Then
             Return Uid.ToString()
-        ElseIf Not String.IsNullOrEmpty(DimensionCmd.ID) Then
-            ' With the "{0}" format and a string argument, the result is the ID text
-            ' unchanged.
-            Return String.Format(CultureInfo.CurrentCulture, "{0}", DimensionCmd.ID)
         Else
-            Return DimensionCmd.ToString()
+            Return MyBase.ToString()
         End If
     End Function
 
