@@ -83,7 +83,11 @@ Partial Public Class PCDConnect
 
         If _Status = STATUS.PCDAndClientCanConnect OrElse _Status = STATUS.PCDProcessNotFound Then
             Try
-                _PCD = TryCast(GetObject("", "PCDLRN.Application"), PCDLRN.Application)
+                Try
+                    _PCD = TryCast(GetObject(, "PCDLRN.Application"), PCDLRN.Application)
+                Catch
+                    ' No running instance is registered.
+                End Try
                 If _PCD Is Nothing Then _PCD = TryCast(CreateObject("PCDLRN.Application"), PCDLRN.Application)
             Catch ex As Exception
                 Trace.WriteLine($"PCDConnect - Get_PCDMISInstance: {ex.Message}")
