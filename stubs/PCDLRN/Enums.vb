@@ -1,5 +1,5 @@
 ' Stand-in for the measuring software's COM automation library (PCDLRN): its enumerations.
-' Members are those the parts name; values are fixed only where the parts' sheets fix them
+' Members are those the parts name; values are fixed only where the parts' code fixes them
 ' (shared values are aliases the code pairs). Enums the parts only name as types hold one member.
 Namespace PCDLRN
 
