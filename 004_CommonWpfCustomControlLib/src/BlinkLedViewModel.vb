@@ -11,7 +11,7 @@ Imports System.Windows.Threading
 Public Class BlinkLedViewModel
     Implements INotifyPropertyChanged
 
-    Private _isBlink As Boolean
+    Private _isBlinkGreen As Boolean
     Private _isBlinkRed As Boolean
     Private _isBlinkOff As Boolean
     Private _isRunning As Boolean
@@ -78,10 +78,10 @@ Public Class BlinkLedViewModel
     ''' </summary>
     Public Property IsBlinkGreen As Boolean
         Get
-            Return _isBlink
+            Return _isBlinkGreen
         End Get
         Set(ByVal value As Boolean)
-            _isBlink = value
+            _isBlinkGreen = value
             OnPropertyChanged()
         End Set
     End Property

@@ -97,8 +97,8 @@ Partial Public Class CustomMessageBox
             ' missing Themes/Brushes.xaml throws, and the outer Catch turns that into Nothing.
             Dim rd = New ResourceDictionary With {.Source = brushesUri}
             If rd.Contains(key) Then
-                Dim poorMansBrush = TryCast(rd(key), Brush)
-                If poorMansBrush IsNot Nothing Then Return poorMansBrush
+                Dim dictionaryBrush = TryCast(rd(key), Brush)
+                If dictionaryBrush IsNot Nothing Then Return dictionaryBrush
             End If
         Catch
             ' Fehler ignorieren

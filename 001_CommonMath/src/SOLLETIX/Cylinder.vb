@@ -156,8 +156,8 @@ Public Class Cylinder
             For Each xPoint In xPoints
                 ' A line through the cross-section point, parallel to the axis, is intersected
                 ' with the original line. This lifts the point back onto the real line.
-                Dim xCirclePlane As New Line(xPoint, Me.Vektor)
-                Dim xNewPoint As Point = Math.SOLLETIX.Structures.Point3.IntersectLineLine_New(xCirclePlane, Line)
+                Dim xAxisLine As New Line(xPoint, Me.Vektor)
+                Dim xNewPoint As Point = Math.SOLLETIX.Structures.Point3.IntersectLineLine_New(xAxisLine, Line)
 
                 If xNewPoint IsNot Nothing Then
                     ' The lifted point must lie less than half the Length from its cross-section point.

@@ -64,7 +64,7 @@ Public Class IPDFile
             Dim iCount As Integer = 0
             Dim sTxt As String
             Dim lTxt() As String
-            Dim s7 As String
+            Dim sKeyword As String
 
             ' Peek returns -1 at end of stream, so an empty file runs no iteration and leaves
             ' every template untouched.
@@ -79,8 +79,8 @@ Public Class IPDFile
                 lTxt = sTxt.Split(",")
                 ' Column 0 holds the setting keyword. An empty line splits into one empty field,
                 ' matches no case and is skipped. Unknown keywords are skipped the same way.
-                s7 = lTxt(0)
-                Select Case s7
+                sKeyword = lTxt(0)
+                Select Case sKeyword
                     Case "VERSION"
                         ' A VERSION line with value 2 sets the offset to 1, so every value after
                         ' it is read from column 6 instead of column 5. Any other version keeps

@@ -137,18 +137,18 @@ Partial Public Structure Vektor3
                 End Select
 
                 If ComparedOK Then
-                    Dim soundVector As Math.SOLLETIX.Vektor3 = Nothing
+                    Dim projectedVector As Math.SOLLETIX.Vektor3 = Nothing
                     Select Case _PCDLevelAxis
                         Case PCDLRN.ENUM_AXIS_TYPE.AXIS_TYPE_X_PLUS, PCDLRN.ENUM_AXIS_TYPE.AXIS_TYPE_X_MINUS
-                            soundVector = New Math.SOLLETIX.Vektor3(0, _FeatureOrientVector.J, _FeatureOrientVector.K).Normalize
+                            projectedVector = New Math.SOLLETIX.Vektor3(0, _FeatureOrientVector.J, _FeatureOrientVector.K).Normalize
                         Case PCDLRN.ENUM_AXIS_TYPE.AXIS_TYPE_Y_PLUS, PCDLRN.ENUM_AXIS_TYPE.AXIS_TYPE_Y_MINUS
-                            soundVector = New Math.SOLLETIX.Vektor3(_FeatureOrientVector.I, 0, _FeatureOrientVector.K).Normalize
+                            projectedVector = New Math.SOLLETIX.Vektor3(_FeatureOrientVector.I, 0, _FeatureOrientVector.K).Normalize
                         Case PCDLRN.ENUM_AXIS_TYPE.AXIS_TYPE_Z_MINUS, PCDLRN.ENUM_AXIS_TYPE.AXIS_TYPE_Z_PLUS
-                            soundVector = New Math.SOLLETIX.Vektor3(_FeatureOrientVector.I, _FeatureOrientVector.J, 0).Normalize
+                            projectedVector = New Math.SOLLETIX.Vektor3(_FeatureOrientVector.I, _FeatureOrientVector.J, 0).Normalize
                     End Select
-                    If Not soundVector Is Nothing Then
+                    If Not projectedVector Is Nothing Then
                         ' This call passes no level axis, so the recursion stops after one step.
-                        PcdLevelAxis = GetPCDRotateAxisForVW(soundVector)
+                        PcdLevelAxis = GetPCDRotateAxisForVW(projectedVector)
 
                     End If
 
