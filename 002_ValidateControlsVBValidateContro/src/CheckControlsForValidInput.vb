@@ -95,7 +95,7 @@ Public Class CheckControlsForValidInput
         Dim numberasdouble As Double
         ' Text that does not parse, such as a lone "-", skips the range check and stays in the
         ' box.
-        If Double.TryParse(Convert.ToString(textbox.Text, System.Globalization.CultureInfo.InvariantCulture), System.Globalization.NumberStyles.Float, Globalization.NumberFormatInfo.InvariantInfo, numberasdouble) Then
+        If Double.TryParse(textbox.Text, System.Globalization.NumberStyles.Float, Globalization.NumberFormatInfo.InvariantInfo, numberasdouble) Then
             ' Both bounds are inclusive, so "-360" and "360" pass and "361" is reverted.
             If (-360 <= numberasdouble AndAlso numberasdouble <= 360) Then
             Else

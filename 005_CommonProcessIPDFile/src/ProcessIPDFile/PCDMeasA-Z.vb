@@ -1206,7 +1206,7 @@ Namespace ProcessIPDFile
                 fc.PutData(pd, 16, 100, 13, "", 0)
                 ' Meas_Angle is already a String, so the text goes in exactly as stored,
                 ' without the culture parse used for pd.X.
-                cmd.PutText(CStr(Me.Meas_Angle), 30, 0)
+                cmd.PutText(Me.Meas_Angle, 30, 0)
 
                 ' Kontrolle auf Void (Lücken/Holes) im Merkmalsablauf
                 cmd.SetToggleString(Me.Void_Detect, PCDLRN.ENUM_FIELD_TYPES.FT_VOID_DETECT, 0)  '512
