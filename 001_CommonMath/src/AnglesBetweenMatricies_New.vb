@@ -68,7 +68,7 @@ Public Class AnglesBetweenMatricies_New
 
         ' a=0 und b=0 => w=+/-90
         If (System.Math.Abs(a) < 0.0000000001) And (System.Math.Abs(b) < 0.0000000001) Then
-            w = 1.5707963267948966#
+            w = PI / 2
             If i_mx.TertiaryAxis.X > 0 Then w = -w
             v = 0
             a = i_mx.SecondaryAxis.Y
@@ -93,9 +93,9 @@ Public Class AnglesBetweenMatricies_New
         End If
 
         ' Liefern u/v/w im Grad
-        oPntData.X = u * 180.0# / 3.141592653589793
-        oPntData.Y = w * 180.0# / 3.141592653589793
-        oPntData.Z = v * 180.0# / 3.141592653589793
+        oPntData.X = u * 180.0# / PI
+        oPntData.Y = w * 180.0# / PI
+        oPntData.Z = v * 180.0# / PI
 
         Return oPntData
     End Function

@@ -1091,7 +1091,7 @@ Partial Public Class CustomMessageBox
                 ' below can take the mouse. &HF012 is SC_MOVE (&HF010) plus HTCAPTION (&H2).
                 ReleaseCapture()
                 ' SC_MOVE + HTCAPTION: systemeigenes Verschieben starten
-                SendMessage(hwnd, WM_SYSCOMMAND, New IntPtr(&HF012&), IntPtr.Zero)
+                SendMessage(hwnd, WM_SYSCOMMAND, New IntPtr(SC_MOVE Or HTCAPTION), IntPtr.Zero)
             End If
         Catch
             ' Ignore everything.
