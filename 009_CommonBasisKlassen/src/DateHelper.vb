@@ -67,11 +67,9 @@ Public Class DateHelper
     ''' <returns>hh mm ss format return</returns>
     '''
     Public Shared Function GetFormattedTimeSpan(_DateTimeBefore As DateTime) As String
-        Dim value As String
         ' "hh" drops whole days, and a custom format shows no sign, so a future
         ' _DateTimeBefore gives the difference unsigned.
-        value = (DateAndTime.Now - _DateTimeBefore).ToString("hh\:mm\:ss")
-        Return value
+        Return (DateAndTime.Now - _DateTimeBefore).ToString("hh\:mm\:ss")
     End Function
 
     Public Shared Function GetFormattedTime() As String

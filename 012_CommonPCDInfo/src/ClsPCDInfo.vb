@@ -613,7 +613,6 @@ Public Class ClsPCDInfo
         Dim sMethodName As String = $"{ConstClassName} - {NameOf(GetSpecialFolderLocation)}"
 
         Try
-            Dim o As New ClsSpecialFolder
             sDefaultDataPath = ClsSpecialFolder.GetSpecialFolderLocation(CSIDL)
         Catch ex As Exception
             MessageBox.Show(ex.Message,

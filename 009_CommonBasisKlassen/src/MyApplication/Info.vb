@@ -32,8 +32,7 @@ Namespace MyApplication
 
 		Public Shared ReadOnly Property Name As String
 			Get
-				Dim n As String = EntryAssembly.GetName.Name
-				Return n
+				Return EntryAssembly.GetName.Name
 			End Get
 		End Property
 
@@ -41,15 +40,13 @@ Namespace MyApplication
 			Get
 				' The entry assembly must carry AssemblyCompanyAttribute, otherwise Company is
 				' read on Nothing and throws; ProductName likewise needs AssemblyProductAttribute.
-				Dim n As String = CType(Attribute.GetCustomAttribute(EntryAssembly, GetType(System.Reflection.AssemblyCompanyAttribute), False), System.Reflection.AssemblyCompanyAttribute).Company
-				Return n
+				Return CType(Attribute.GetCustomAttribute(EntryAssembly, GetType(System.Reflection.AssemblyCompanyAttribute), False), System.Reflection.AssemblyCompanyAttribute).Company
 			End Get
 		End Property
 
 		Public Shared ReadOnly Property ProductName As String
 			Get
-				Dim n As String = CType(Attribute.GetCustomAttribute(EntryAssembly, GetType(System.Reflection.AssemblyProductAttribute), False), System.Reflection.AssemblyProductAttribute).Product
-				Return n
+				Return CType(Attribute.GetCustomAttribute(EntryAssembly, GetType(System.Reflection.AssemblyProductAttribute), False), System.Reflection.AssemblyProductAttribute).Product
 			End Get
 		End Property
 

@@ -51,8 +51,7 @@ Namespace Converter
         End Function
 
         Public Function ConvertBack(value As Object, targetType As Type, parameter As Object, culture As CultureInfo) As Object Implements IValueConverter.ConvertBack
-            Dim oResult As Object = New NotImplementedException("Converter_CounterToVisibility - ConvertBack()")
-            Return oResult
+            Return New NotImplementedException("Converter_CounterToVisibility - ConvertBack()")
         End Function
     End Class
 

@@ -315,7 +315,7 @@ Public Class oToolkitFeatures
         FindByID = Nothing
         For Each onePart As PCDCommandClass In Me
             'look at first command with part (only one PCDCommandClass existing for each part)
-            If String.Equals(CType(onePart.Item(0), PCDLRN.ICommand).ID, ID) Then
+            If String.Equals(onePart.Item(0).ID, ID) Then
                 FindByID = onePart(0) : Exit Function
             End If
         Next

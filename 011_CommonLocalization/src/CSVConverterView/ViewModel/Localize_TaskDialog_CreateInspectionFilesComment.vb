@@ -35,7 +35,6 @@ Namespace CSVConverterView.ViewModel
         ''' </summary>
         Public Shared Function CreateInstance(writer As ResXResourceWriter, SelectedLanguage As String) As Boolean
 
-            Dim ret As Boolean = False
 
             Select Case SelectedLanguage
                 Case "de"
@@ -85,9 +84,8 @@ Namespace CSVConverterView.ViewModel
 
             ' Set unconditionally, so callers cannot tell from the result whether any language
             ' matched.
-            ret = True
 
-            Return ret
+            Return True
         End Function
 
     End Class

@@ -34,7 +34,6 @@ Namespace CSVConverterView.ViewModel
         ''' </summary>
         Public Shared Function CreateInstance(writer As ResXResourceWriter, SelectedLanguage As String) As Boolean
 
-            Dim ret As Boolean = False
 
             Select Case SelectedLanguage
                 Case "de"
@@ -80,9 +79,8 @@ Namespace CSVConverterView.ViewModel
 
             End Select
 
-            ret = True
 
-            Return ret
+            Return True
         End Function
 
     End Class
