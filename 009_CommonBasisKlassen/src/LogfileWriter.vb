@@ -20,7 +20,7 @@ Public Class LogfileWriter
 	''' </summary>
 	Private Const ConstClassName As String = "LogfileWriter"
 	Private Shared LocalApplicationDataDirectoryInfo As DirectoryInfo
-	Private Shared LogfileFullNane As String
+	Private Shared LogfileFullName As String
 	'Filestream
 	Private ReadOnly FileStreamLogfile As FileStream
 	Public Property FileLoader As IXMLFileLoader Implements ILogfileWriter.FileLoader
@@ -41,7 +41,7 @@ Public Class LogfileWriter
 		Try
 
 			LocalApplicationDataDirectoryInfo = _LocalApplicationDataDirectoryInfo
-			LogfileFullNane = _LogfileFullNane
+			LogfileFullName = _LogfileFullNane
 
 			' Create directory and set permission for everyone
 			If Not LocalApplicationDataDirectoryInfo.Exists Then
@@ -59,7 +59,7 @@ Public Class LogfileWriter
 				LocalApplicationDataDirectoryInfo.SetAccessControl(_DirectorySecurity)
 			End If
 
-			' FilePath always equals LogfileFullNane, so the XML loader gets the log file
+			' FilePath always equals LogfileFullName, so the XML loader gets the log file
 			' path.
 			FilePath = GetFilename()
 
@@ -67,7 +67,7 @@ Public Class LogfileWriter
 			FileLoader = New XMLFileLoader(FilePath)
 
 			'Filestream
-			FileStreamLogfile = New FileStream(LogfileFullNane, FileMode.Create)
+			FileStreamLogfile = New FileStream(LogfileFullName, FileMode.Create)
 
 			'TextWriterTraceListener/TL
 			_TL = New TextWriterTraceListener(FileStreamLogfile)
@@ -76,7 +76,7 @@ Public Class LogfileWriter
 			Trace.AutoFlush = True
 
 			'Logfile created
-			Trace.WriteLine(String.Format("{0} - {1} {2} ", ConstClassName, LogfileFullNane, DateHelper.GetTimeStampedString("Logfile created")))
+			Trace.WriteLine(String.Format("{0} - {1} {2} ", ConstClassName, LogfileFullName, DateHelper.GetTimeStampedString("Logfile created")))
 
 		Catch ex As Exception
 			MessageBox.Show(ex.Message, ConstMethodName, MessageBoxButton.OK, MessageBoxImage.Warning)
@@ -125,11 +125,11 @@ Public Class LogfileWriter
 
 			Trace.WriteLine(DateHelper.GetTimeStampedString("OpenLogfile"))
 
-			If Not String.IsNullOrEmpty(LogfileFullNane) Then
+			If Not String.IsNullOrEmpty(LogfileFullName) Then
 
 				Dim _PSI As New ProcessStartInfo
 				_PSI.UseShellExecute = True
-				_PSI.FileName = LogfileFullNane
+				_PSI.FileName = LogfileFullName
 				_PSI.ErrorDialog = True
 				Process.Start(_PSI)
 
@@ -190,7 +190,7 @@ Public Class LogfileWriter
 
 		Try
 
-			_ReturnString = LogfileFullNane
+			_ReturnString = LogfileFullName
 
 		Catch ex As Exception
 			MessageBox.Show(ex.Message, ConstMethodName, MessageBoxButton.OK, MessageBoxImage.Warning)

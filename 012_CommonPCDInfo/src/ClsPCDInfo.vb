@@ -122,7 +122,7 @@ Public Class ClsPCDInfo
     ''' </summary>
     ''' <param name="sExecutable">The s executable.</param>
     Public Sub New(ByVal sExecutable As String)
-        Dim ConstClassName As String = $"{NameOf(ClsPCDInfo)} - Sub New(1)"
+        Dim sMethodName As String = $"{NameOf(ClsPCDInfo)} - Sub New(1)"
         Try
             ' Nimm die übergebene PCDLRN.exe.
             _PcdExecutable = sExecutable
@@ -132,7 +132,7 @@ Public Class ClsPCDInfo
 
         Catch ex As Exception
             MessageBox.Show(ex.Message,
-                            ConstClassName, MessageBoxButton.OK, MessageBoxImage.Warning)
+                            sMethodName, MessageBoxButton.OK, MessageBoxImage.Warning)
         End Try
 
     End Sub
@@ -142,7 +142,7 @@ Public Class ClsPCDInfo
     ''' </summary>
     ''' <param name="PCDVersions"></param>
     Public Sub New(ByRef PCDVersions As ObservableCollection(Of ClsPCDInfo))
-        Dim ConstClassName As String = $"{NameOf(ClsPCDInfo)} - Sub New(2)"
+        Dim sMethodName As String = $"{NameOf(ClsPCDInfo)} - Sub New(2)"
         Try
             ' The collection is kept by reference, so versions added by a later scan appear in the
             ' caller's collection. This constructor looks up no executable, so PcdFileVersionInfo
@@ -150,7 +150,7 @@ Public Class ClsPCDInfo
             i_PCDVersions = PCDVersions
         Catch ex As Exception
             MessageBox.Show(ex.Message,
-                            ConstClassName, MessageBoxButton.OK, MessageBoxImage.Warning)
+                            sMethodName, MessageBoxButton.OK, MessageBoxImage.Warning)
         End Try
     End Sub
 
@@ -878,7 +878,7 @@ Public Class ClsPCDInfo
             ' ----------
             ' Wird mit Speichern eine *.PP von PC-DMIS eigens ausgelesen da dieses Verzeichnis als Standardpfad angenommen wird.
             ' -----------------------------------------------------------------------------------------
-            WSettingsHandler.GetValue(1, myDataStructure, "DefaultPartProgram", oPcdSearchOptions.DefaultPartProgram_Foldername)
+            WSettingsHandler.GetValue(PcdmisSettingsWrapped.ClsSettingsHandler.CURRENT_USER, myDataStructure, "DefaultPartProgram", oPcdSearchOptions.DefaultPartProgram_Foldername)
             Trace.WriteLine($"{sMethodName} {NameOf(SearchOptions.DefaultPartProgram_Foldername)}: {oPcdSearchOptions.DefaultPartProgram_Foldername}")
 
             ' Recall Alignment Folders
@@ -887,7 +887,7 @@ Public Class ClsPCDInfo
             ' ----------
             ' Wird beim laden einer *.par von PC-DMIS eigens ausgelesen da dieses Verzeichnis als Standardpfad angenommen wird.
             ' -----------------------------------------------------------------------------------------
-            WSettingsHandler.GetValue(1, myDataStructure, "RecallAlignUserSearchDirectory", oPcdSearchOptions.RecallAlign_UserSearchDirectory)
+            WSettingsHandler.GetValue(PcdmisSettingsWrapped.ClsSettingsHandler.CURRENT_USER, myDataStructure, "RecallAlignUserSearchDirectory", oPcdSearchOptions.RecallAlign_UserSearchDirectory)
             Trace.WriteLine($"{sMethodName} {NameOf(SearchOptions.RecallAlign_UserSearchDirectory)}: {oPcdSearchOptions.RecallAlign_UserSearchDirectory}")
 
             Trace.WriteLine($"{sMethodName} {NameOf(SearchOptions.RecallAlignment_SearchesInCurrentDirectory)}: {oPcdSearchOptions.RecallAlignment_SearchesInCurrentDirectory}")
@@ -898,9 +898,9 @@ Public Class ClsPCDInfo
             ' ------------------
             'Pfade PCDMIS-Versionsbasiert unterscheiden
             If (WSettingsHandler.VersionYear >= 2025) Then
-                WSettingsHandler.GetValue(2, "USER_Option", "LoadProbeUserSearchDirectory", oPcdSearchOptions.LoadProbe_UserSearchDirectory)
+                WSettingsHandler.GetValue(PcdmisSettingsWrapped.ClsSettingsHandler.LOCAL_MACHINE, "USER_Option", "LoadProbeUserSearchDirectory", oPcdSearchOptions.LoadProbe_UserSearchDirectory)
             Else
-                WSettingsHandler.GetValue(1, myDataStructure, "LoadProbeUserSearchDirectory", oPcdSearchOptions.LoadProbe_UserSearchDirectory)
+                WSettingsHandler.GetValue(PcdmisSettingsWrapped.ClsSettingsHandler.CURRENT_USER, myDataStructure, "LoadProbeUserSearchDirectory", oPcdSearchOptions.LoadProbe_UserSearchDirectory)
             End If
             Trace.WriteLine($"{sMethodName} {NameOf(SearchOptions.LoadProbe_UserSearchDirectory)}: {oPcdSearchOptions.LoadProbe_UserSearchDirectory}")
 
@@ -910,7 +910,7 @@ Public Class ClsPCDInfo
 
             ' Get Calling Subroutine Folders
             ' -------------------------------
-            WSettingsHandler.GetValue(1, myDataStructure, "SubroutineUserSearchDirectory", oPcdSearchOptions.Subroutine_UserSearchDirectory)
+            WSettingsHandler.GetValue(PcdmisSettingsWrapped.ClsSettingsHandler.CURRENT_USER, myDataStructure, "SubroutineUserSearchDirectory", oPcdSearchOptions.Subroutine_UserSearchDirectory)
             Trace.WriteLine($"{sMethodName} {NameOf(SearchOptions.Subroutine_UserSearchDirectory)}: {oPcdSearchOptions.Subroutine_UserSearchDirectory}")
 
             Trace.WriteLine($"{sMethodName} {NameOf(SearchOptions.Subroutine_SearchesInCurrentDirectory)}: {oPcdSearchOptions.Subroutine_SearchesInCurrentDirectory}")
@@ -1626,7 +1626,7 @@ Public Class ClsPCDInfo
             Dim outValue As String = String.Empty ' read_hkcu
             ' Returns Nothing when the entry is not found. GetSearchOptions treats Nothing like
             ' "0".
-            Dim isFound As Boolean = WSettingsHandler.GetValue(1, section, entryname, outValue)
+            Dim isFound As Boolean = WSettingsHandler.GetValue(PcdmisSettingsWrapped.ClsSettingsHandler.CURRENT_USER, section, entryname, outValue)
 
             'Output to console
             Trace.WriteLine($"{sMethodName} {"CURRENT_USER"} {"section"}:{section} {"entryname"}:{entryname} {NameOf(outValue)}={outValue}")
