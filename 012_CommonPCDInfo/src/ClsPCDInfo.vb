@@ -1620,7 +1620,7 @@ Public Class ClsPCDInfo
     ''' <param name="entryname">Environment entry.</param>
     ''' <returns>String as environment entry.</returns>
     Public Function GetCurrentUserSetting(section As String, entryname As String) As String
-        Dim sMethodName As String = $"{NameOf(ConstClassName)} - {NameOf(GetCurrentUserSetting)}"
+        Dim sMethodName As String = $"{ConstClassName} - {NameOf(GetCurrentUserSetting)}"
         Dim currentUserDataStructureValueLong As String = Nothing
         Try
             Dim outValue As String = String.Empty ' read_hkcu
