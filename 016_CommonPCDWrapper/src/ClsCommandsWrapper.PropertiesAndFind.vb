@@ -550,9 +550,7 @@ commandsPCD As ClsCommandsWrapperPCD
             End If
 
             Dim iCmd As Command = Cmds.Item(sSearchID)
-            If iCmd IsNot Nothing Then
-                iCmd = TryCast(iCmd, Command)
-            Else
+            If iCmd Is Nothing Then
                 iCmd = TryCast(FindCmdInstanceOfPOPunktByIDAndPositionCursorBehind(Cmds, sSearchID), Command)
             End If
 
