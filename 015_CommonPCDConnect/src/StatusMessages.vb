@@ -10,13 +10,13 @@ Public Class StatusMessages
     ''' Backing field for HasBeenShown_ProcessNotFoundMessage. Only that property reads or
     ''' writes it.
     ''' </summary>
-    Private Shared _IsProcessFound As Boolean
+    Private Shared _HasBeenShown_ProcessNotFoundMessage As Boolean
     Public Shared Property HasBeenShown_ProcessNotFoundMessage() As Boolean
         Get
-            Return _IsProcessFound
+            Return _HasBeenShown_ProcessNotFoundMessage
         End Get
         Set(value As Boolean)
-            _IsProcessFound = value
+            _HasBeenShown_ProcessNotFoundMessage = value
         End Set
     End Property
     Private Shared _HasBeenShown_PCDIs64Bit_ClientIs32BitMessage As Boolean

@@ -45,7 +45,7 @@ Public Class ClsAlignmentUid
         End Get
     End Property
 
-    Private Function GetAlignmentAxis(ByVal iNdex As Integer) As String
+    Private Function GetAlignmentAxis(ByVal index As Integer) As String
 
         Dim sreturn As String
 
@@ -62,13 +62,13 @@ Public Class ClsAlignmentUid
             Dim sToggleStrings() As String = cmd.GetToggleString(PCDLRN.ENUM_FIELD_TYPES.FT_AUTO_VERIFY, 1).Split("|")
 
             ' Toggle values count from 1, so a value of 3 selects sToggleStrings(2).
-            Dim iToggleValue As Integer = cmd.GetToggleValue(PCDLRN.ENUM_FIELD_TYPES.FT_AUTO_VERIFY, iNdex) - 1
+            Dim iToggleValue As Integer = cmd.GetToggleValue(PCDLRN.ENUM_FIELD_TYPES.FT_AUTO_VERIFY, index) - 1
 
             sreturn = sToggleStrings(iToggleValue)
 
             ' Indexes 0 and 2 keep the sign, so "XMINUS" becomes "-XDIR". Index 1 keeps only the
             ' axis. Names not listed pass through unchanged.
-            Select Case iNdex
+            Select Case index
                 Case 0, 2
                     Select Case sreturn
                         Case "XPLUS"

@@ -112,7 +112,7 @@ Public Class ClsCommandWrapperBase
                     Dim slaveCmd = WLoadProbe.Command
                     Dim slaveCmds = slaveCmd.Parent
                     Dim PartProg = slaveCmds.Parent
-                    Dim MasterArm = PartProg.Parent
+                    Dim PartProgs = PartProg.Parent
                     ' Captured before the insertion point moves, so the user's cursor can be put
                     ' back afterwards.
                     Dim cursorUid As UID = New UID(slaveCmds.CurrentCommand)

@@ -36,34 +36,34 @@ Public Class ClsDimensionUid
             ' Gehe weiter nach vorne bis zum nächsten Do
 
             '#######################################################
-            Dim PoorMan1 As ClsCommandWrapper = Nothing
+            Dim FirstStartDo As ClsCommandWrapper = Nothing
 
             ' Scans at most 20 commands ahead for the first start-do. If none is found, the second
             ' scan is skipped.
             For iCount As Int32 = 1 To 20
 
                 obcmd.[Next]()
-                PoorMan1 = New ClsCommandWrapper(obcmd)
+                FirstStartDo = New ClsCommandWrapper(obcmd)
 
-                If PoorMan1.Type = PCDLRN.OBTYPE.OB_START_DO Then
+                If FirstStartDo.Type = PCDLRN.OBTYPE.OB_START_DO Then
                     Exit For
                 End If
 
             Next
 
             '############################################################################
-            Dim PoorMan2 As ClsCommandWrapper = Nothing
+            Dim SecondStartDo As ClsCommandWrapper = Nothing
 
-            If PoorMan1 IsNot Nothing AndAlso PoorMan1.Type = PCDLRN.OBTYPE.OB_START_DO Then
-                obcmd = PoorMan1.Command
+            If FirstStartDo IsNot Nothing AndAlso FirstStartDo.Type = PCDLRN.OBTYPE.OB_START_DO Then
+                obcmd = FirstStartDo.Command
 
                 ' Same limited scan, this time for the next start-do.
                 For iCount As Int32 = 1 To 20
                     obcmd.Next()
 
-                    PoorMan2 = New ClsCommandWrapper(obcmd)
+                    SecondStartDo = New ClsCommandWrapper(obcmd)
 
-                    If PoorMan2.Type = PCDLRN.OBTYPE.OB_START_DO Then
+                    If SecondStartDo.Type = PCDLRN.OBTYPE.OB_START_DO Then
                         Exit For
                     End If
 
@@ -76,8 +76,8 @@ Public Class ClsDimensionUid
             Dim Last As ClsUID = Nothing
             Dim EndIfCount As Int32 = 0
 
-            If PoorMan2 IsNot Nothing AndAlso PoorMan2.Type = PCDLRN.OBTYPE.OB_START_DO Then
-                obcmd = PoorMan2.Command
+            If SecondStartDo IsNot Nothing AndAlso SecondStartDo.Type = PCDLRN.OBTYPE.OB_START_DO Then
+                obcmd = SecondStartDo.Command
 
                 ' Walks at most 20 commands. It stops at an end-do, at the second unlabelled
                 ' end-if, or when Next no longer advances.

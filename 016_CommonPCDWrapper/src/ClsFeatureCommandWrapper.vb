@@ -194,7 +194,7 @@ Public Class ClsFeatureCommandWrapper
         Const SubName As String = "InitProperties"
         Dim ClassAndSubName As String = $"{ConstClassName} - {SubName}"
         Dim _Retval As Boolean = False
-        Dim _LocalSolveExpression As String
+        Dim toolkitVWMP As String
 
         Try
 
@@ -217,10 +217,10 @@ Public Class ClsFeatureCommandWrapper
 
                 Case PCDLRN.OBTYPE.TOOLKIT_ITEM_HEADER
                     'Get the toolkit command and see if it is a ESF feature.
-                    _LocalSolveExpression = cmd.GetToolkitData("VWMP")
+                    toolkitVWMP = cmd.GetToolkitData("VWMP")
                     ' A toolkit item counts as ESF only when this text starts with "VW".
                     ' Otherwise IsESF stays False and ESFFeature stays Nothing.
-                    If CStr(_LocalSolveExpression).StartsWith("VW") Then
+                    If toolkitVWMP.StartsWith("VW") Then
                         IsESF = True
                         ESFFeature = New ClsESFFeature(m_Uid)
                     End If

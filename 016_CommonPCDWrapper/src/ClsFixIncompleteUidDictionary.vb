@@ -77,9 +77,9 @@ Public Class ClsFixIncompleteUidDictionary
     Public Function FixUidDictionary(ByVal _AsyncWorker As BackgroundWorker, ByVal _DoWorkEventArgs As DoWorkEventArgs) As Dictionary(Of Integer, ClsUID)
         Dim _FixUidDictionary As Dictionary(Of Integer, ClsUID) = Nothing
         Dim MethodName As String = $"{ConstClassName} - {NameOf(FixUidDictionary)}"
-        Dim ElapsedTime As Date
+        Dim StartTime As Date
         Try
-            ElapsedTime = Now
+            StartTime = Now
             MissingItemsDictionary = New Dictionary(Of Integer, ClsUID)
             Dim StatusBarInfo As New ClsStatusBarInfo With {
                 .Message = "FixUidDictionary"
@@ -147,7 +147,7 @@ Public Class ClsFixIncompleteUidDictionary
                 Trace.WriteLine($"{MethodName} {msg}")
             End If
 
-            Trace.WriteLine($"{MethodName} Time to Fix the UidDictionary = {DateHelper.GetFormattedTimeSpan(ElapsedTime)}")
+            Trace.WriteLine($"{MethodName} Time to Fix the UidDictionary = {DateHelper.GetFormattedTimeSpan(StartTime)}")
 
         Catch ex As Exception
 

@@ -606,13 +606,13 @@ Public Class ClsWrapperCADPolyLinesOnSurface
             Dim average As Double = sum / ZLieAround.Count
 
             ' ✅ Toleranz: 0.5%
-            Dim minimal As Double = average * 0.005
+            Dim tolerance As Double = average * 0.005
 
             ' ✅ Finde maximale Abweichung
             Dim maxWert As Double = ZLieAround.Max(Function(d) System.Math.Abs(d - average))
 
             ' ✅ Toleranz-Prüfung
-            belowOnCircle = (maxWert <= minimal)
+            belowOnCircle = (maxWert <= tolerance)
             MaxLieAbove = maxWert
 
             ' ✅ DEBUG: Ausgabe
@@ -621,7 +621,7 @@ Public Class ClsWrapperCADPolyLinesOnSurface
                 Trace.WriteLine($"  - Mittelpunkt: {cir.Center}")
                 Trace.WriteLine($"  - Durchschn. Radius: {average:F4} mm")
                 Trace.WriteLine($"  - Max. Abweichung: {MaxLieAbove:F4} mm")
-                Trace.WriteLine($"  - Toleranz: {minimal:F4} mm")
+                Trace.WriteLine($"  - Toleranz: {tolerance:F4} mm")
                 Trace.WriteLine($"  - Liegt auf Kreis: {belowOnCircle}")
 
                 ' Only accepted groups are marked and get D2 = mean radius. GetCircleSegments and
