@@ -38,24 +38,32 @@ Public Class PCDApplicationWrapper
     ''' </summary>
     Public Function ConnectToPCDMIS() As Boolean Implements IPCDApplication.Connect
         Try
-            Dim running As Application = Nothing
-            Try
-                running = TryCast(GetObject(, "PCDLRN.Application"), Application)
-            Catch
-                ' No running instance is registered.
-            End Try
-            If running Is Nothing Then
-                ' This is reached when no running instance is found, or GetObject returns an
-                ' object that TryCast rejects.
-                running = TryCast(CreateObject("PCDLRN.Application"), Application)
-            End If
-            _pcdApplication = running
+            _pcdApplication = GetRunningOrNewApplication()
             Return _pcdApplication IsNot Nothing
         Catch ex As Exception
             ' Only the message is logged, and the exception is not rethrown.
             Trace.WriteLine($"PCDApplicationWrapper.ConnectToPCDMIS failed: {ex.Message}")
             Return False
         End Try
+    End Function
+
+    ''' <summary>
+    ''' The running application when one is registered, else a new one. An exception from
+    ''' CreateObject goes to the caller. PCDConnect's status check asks the same way.
+    ''' </summary>
+    Friend Shared Function GetRunningOrNewApplication() As Application
+        Dim running As Application = Nothing
+        Try
+            running = TryCast(GetObject(, "PCDLRN.Application"), Application)
+        Catch
+            ' No running instance is registered.
+        End Try
+        If running Is Nothing Then
+            ' This is reached when no running instance is found, or GetObject returns an
+            ' object that TryCast rejects.
+            running = TryCast(CreateObject("PCDLRN.Application"), Application)
+        End If
+        Return running
     End Function
 
     Public Sub DisconnectFromPCDMIS() Implements IPCDApplication.Disconnect

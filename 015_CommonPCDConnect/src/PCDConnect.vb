@@ -83,12 +83,7 @@ Partial Public Class PCDConnect
 
         If _Status = STATUS.PCDAndClientCanConnect OrElse _Status = STATUS.PCDProcessNotFound Then
             Try
-                Try
-                    _PCD = TryCast(GetObject(, "PCDLRN.Application"), PCDLRN.Application)
-                Catch
-                    ' No running instance is registered.
-                End Try
-                If _PCD Is Nothing Then _PCD = TryCast(CreateObject("PCDLRN.Application"), PCDLRN.Application)
+                _PCD = PCDApplicationWrapper.GetRunningOrNewApplication()
             Catch ex As Exception
                 Trace.WriteLine($"PCDConnect - Get_PCDMISInstance: {ex.Message}")
                 _PCD = Nothing
