@@ -403,7 +403,7 @@ Public Class ClsPPsWrapper
             ' ClsPPsWrapper, ends in the message box below and a False result.
             PPs = DirectCast(PPs, PCDLRN.PartPrograms)
             Me.WrappedPPList = New List(Of ClsPPWrapper)
-            Dim ActiveFullName As String = If(PPs.Parent.ActivePartProgram Is Nothing, Nothing, PPs.Parent.ActivePartProgram.FullName)
+            Dim ActiveFullName As String = PPs.Parent.ActivePartProgram?.FullName
 
             ' *** ACTIVE PART PROGRAM FIRST
             If Not PPs.Parent.ActivePartProgram Is Nothing Then
