@@ -451,9 +451,11 @@ Namespace AvalonDock.ViewModel
                                                                               Try
                                                                                   Trace.WriteLine(functionName)
 
+                                                                                  ' A failed read throws here, inside this Try, and not later on the UI thread.
+                                                                                  xmlLayout = ant.Result
                                                                                   ' Ensure that any modifications to the UI happen on the UI thread
                                                                                   Application.Current.Dispatcher.BeginInvoke(New Action(Sub()
-                                                                                                                                            SendLayoutLoadMessage(ant.Result, _layoutFileName)
+                                                                                                                                            SendLayoutLoadMessage(xmlLayout, _layoutFileName)
                                                                                                                                         End Sub), System.Windows.Threading.DispatcherPriority.Background)
 
                                                                               Catch exp1 As AggregateException
