@@ -185,24 +185,23 @@ Namespace ViewModel 'Development
         End Function
 
         ''' <summary>
-        ''' Handler for ClosePartProgramEvent. The PP argument is only checked for Nothing. The
-        ''' object released comes from PCD.ActivePartProgram, so PCD must be set whenever PP is not
-        ''' Nothing.
+        ''' Handler for ClosePartProgramEvent. The object released is the closed program PP, which
+        ''' need not be the active one.
         ''' </summary>
         Private Sub ReleasePartProgramm(ByVal PP As PCDLRN.PartProgram)
             Dim Method As String = $"{ConstClassName} - {NameOf(ReleasePartProgramm)}"
             Try
                 If Not PP Is Nothing Then
-                    If TypeOf PCD.ActivePartProgram Is Common.PCDWrapper.ClsPPWrapper Then
-                        Dim wClsPPWrapper As Common.PCDWrapper.ClsPPWrapper = TryCast(PCD.ActivePartProgram, Common.PCDWrapper.ClsPPWrapper)
+                    If TypeOf PP Is Common.PCDWrapper.ClsPPWrapper Then
+                        Dim wClsPPWrapper As Common.PCDWrapper.ClsPPWrapper = TryCast(PP, Common.PCDWrapper.ClsPPWrapper)
                         If Marshal.IsComObject(wClsPPWrapper.PP) Then
                             Trace.WriteLine(Marshal.FinalReleaseComObject(wClsPPWrapper.PP))
                             Marshal.FinalReleaseComObject(wClsPPWrapper.PP)
                         End If
                     Else
-                        If Marshal.IsComObject(PCD.ActivePartProgram) Then
-                            Trace.WriteLine(Marshal.FinalReleaseComObject(PCD.ActivePartProgram))
-                            Marshal.FinalReleaseComObject(PCD.ActivePartProgram)
+                        If Marshal.IsComObject(PP) Then
+                            Trace.WriteLine(Marshal.FinalReleaseComObject(PP))
+                            Marshal.FinalReleaseComObject(PP)
                         End If
                     End If
                 End If
