@@ -95,9 +95,6 @@ Public Class ClsUidBase
 
   Public Property Cmds As PCDLRN.Commands
     Get
-      If (_Cmds Is Nothing) Then
-        Stop
-      End If
       Return _Cmds
     End Get
     Set(value As PCDLRN.Commands)
