@@ -48,13 +48,13 @@ Public Class ClsAlignCmndWrapper
             If _AlignCmnd Is Nothing Then
                 Exit Sub
             End If
-            ' The identifier is built before the command is stored. If ClsUID fails, the catch
-            ' below reports it and the wrapped command stays unset.
-            Me.Uid = New ClsUID(_AlignCmnd.Parent, _Cmds)
+            ' The command is stored before the identifier is built. If ClsUID fails, the catch
+            ' below reports it and only Uid stays unset.
             Me.AlignCmnd = _AlignCmnd
+            Me.Uid = New ClsUID(_AlignCmnd.Parent, _Cmds)
         Catch ex As Exception
             ' Errors are reported in a warning box and not rethrown. The object is still returned,
-            ' possibly with Uid or the wrapped command unset.
+            ' possibly with Uid unset.
             MessageBox.Show(ex.Message, CurrentProcedureName, MessageBoxButton.OK, MessageBoxImage.Warning)
         End Try
     End Sub
