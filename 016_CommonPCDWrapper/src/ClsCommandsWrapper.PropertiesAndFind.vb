@@ -84,6 +84,10 @@ Partial Public Class ClsCommandsWrapper
     ''' happen as one step.
     ''' </summary>
     Private ReadOnly _progressLock As New Object()
+    ''' <summary>
+    ''' Lets the sorting threads add to the shared lists and dictionaries one at a time.
+    ''' </summary>
+    Private ReadOnly _sortLock As New Object()
     'NumThreads
     '---
     Friend NumThreads As Integer = 32 'NumThreads of threads to spin up

@@ -634,7 +634,7 @@ Partial Public Class ClsCommandsWrapper
 
     ''' <summary>
     ''' Thread start routine for sorting one read area into the typed lists. It requires the
-    ''' lists to exist already and each UID's WrappedCmd to be set.
+    ''' lists to exist already; an index without a UID or a wrapped command is skipped.
     ''' </summary>
     Public Sub ThreadWorkSortInLists(_ThreadWorkObject As ClsCommandsWrapper.ClsThreadWorkObject)
 
@@ -649,15 +649,19 @@ Partial Public Class ClsCommandsWrapper
 
                 If SortedUidDictionary.TryGetValue(i, UidOfCmd) = False Then
                     Debugger.Break()
+                    Continue For
                 End If
 
                 Dim WCmd = UidOfCmd.WrappedCmd
                 If WCmd Is Nothing Then
                     Debugger.Break()
+                    Continue For
                 End If
 
-                'Sort the Commands from each thread in to cmdList
-                SortInLists(WCmd)
+                'Sort the Commands from each thread in to cmdList, one thread at a time
+                SyncLock _sortLock
+                    SortInLists(WCmd)
+                End SyncLock
 
                 ' iCount is shared by every thread of the pass and is reset by the caller. The
                 ' percentage is measured against all commands, not against this area.
@@ -709,9 +713,8 @@ Partial Public Class ClsCommandsWrapper
 #Region "Thread aller erstellten WrapperCommands Sortierung to UidDictionaries"
 
     ''' <summary>
-    ''' Thread start routine that fills the Sorted...UidDictionary sets for one read area. There
-    ''' is no Try here, so a missing index throws KeyNotFoundException at the indexer. That
-    ''' exception is unhandled on this thread, which ends the process.
+    ''' Thread start routine that fills the Sorted...UidDictionary sets for one read area. An
+    ''' index without a UID entry is skipped.
     ''' </summary>
     Public Sub ThreadWorkSortInUidDictionaries(_ThreadWorkObject As ClsCommandsWrapper.ClsThreadWorkObject)
 
@@ -721,12 +724,17 @@ Partial Public Class ClsCommandsWrapper
         For i As Integer = readArea.StartIndex To readArea.EndIndex
             iCount += 1
 
-            Dim UidOfCmd = SortedUidDictionary(i)
+            Dim UidOfCmd As ClsUID = Nothing
+            If SortedUidDictionary.TryGetValue(i, UidOfCmd) = False Then
+                Continue For
+            End If
 
             ' The key is boxed as an Integer and the value is the ClsUID. This matches the
             ' casts in SortInUidDictionaries.
             Dim entry = New DictionaryEntry(i, UidOfCmd)
-            SortInUidDictionaries(entry)
+            SyncLock _sortLock
+                SortInUidDictionaries(entry)
+            End SyncLock
 
 
             Dim iPercent As Integer = CInt((iCount / iMax) * 100)
