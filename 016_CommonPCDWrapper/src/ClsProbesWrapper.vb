@@ -244,7 +244,7 @@ Public Class ClsProbesWrapper
                     .ProgressbarOne.Value = index
                     .ProgressbarOne.Text = $"{ index} of { MyBase.Count}"
                     .Message = $"Create Tip list for {wLoadProbe.FileName} ..."
-                    .AsyncWorker.ReportProgress(index, aStatusBarProgressOneInfo)
+                    .AsyncWorker?.ReportProgress(index, aStatusBarProgressOneInfo)
                 End With
 
 
@@ -269,6 +269,7 @@ Public Class ClsProbesWrapper
                 Else
                     Me.CancelChanges() ' do not save changes !
                 End If
+                wProbeList.Add(wProbe)
             Next
             aStatusBarProgressOneInfo.ProgressBarAus(ClsStatusBarInfo.ENUM_PROGRESSBAR.ProgressbarOne)
 
@@ -307,6 +308,8 @@ Public Class ClsProbesWrapper
                 Throw New Exception("Something went wrong.")
             Else
                 bIsProbesReleased = True
+                ' Lets the next CancelChanges or SaveChanges see that it is already released.
+                Probes = Nothing
             End If
 
         Catch ex As Exception
@@ -409,8 +412,8 @@ Public Class ClsProbesWrapper
         Dim sTitle As String = $"{ NameOf(ClsProbesWrapper)} - { NameOf(SaveChanges)}()"
         Try
 
-            ' Nothing means Probes was never assigned, and the second constructor does not
-            ' assign it. The call then does nothing.
+            ' Nothing means Probes was never assigned (the second constructor does not assign
+            ' it) or has already been released. The call then does nothing.
             If Probes Is Nothing Then Return
 
             Probes.SaveChanges()
@@ -430,8 +433,7 @@ Public Class ClsProbesWrapper
         Dim sTitle As String = $"{ NameOf(ClsProbesWrapper)} - { NameOf(CancelChanges)}()"
         Try
 
-            ' Probes is not set to Nothing after release, so this only catches a Probes that
-            ' was never assigned.
+            ' Nothing when Probes was never assigned or has already been released.
             If Probes Is Nothing Then Return 'Check if probes object is already released
 
             Probes.CancelChanges()
