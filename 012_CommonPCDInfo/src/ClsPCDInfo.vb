@@ -817,8 +817,8 @@ Public Class ClsPCDInfo
                 myOutValueLong = "146" ' 10010010
             End If
 
-            ' Dec 2 Bin
-            Dim aryBinValueLong As Char() = TypeConversion.Dec2Bin(CLng(myOutValueLong)).ToCharArray()
+            ' Dec 2 Bin, padded with leading zeros to the nine flags read below
+            Dim aryBinValueLong As Char() = TypeConversion.Dec2Bin(CLng(myOutValueLong)).PadLeft(9, "0"c).ToCharArray()
             Dim binaryString As Char() = Nothing
             Dim counter As Integer = 0
 
@@ -830,9 +830,7 @@ Public Class ClsPCDInfo
             Next
 
             oPcdSearchOptions = New SearchOptions
-            ' Indices 0 to 6 are read without a length check, so the binary text must have at
-            ' least seven characters; otherwise the read throws and Nothing is returned. Indices 7
-            ' and 8 are optional.
+            ' Index 0 is the lowest bit of the stored value.
             If CStr(binaryString(0)) = "1" Then
                 ' Current Directory
                 oPcdSearchOptions.RecallAlignment_SearchesInCurrentDirectory = True
@@ -1339,14 +1337,14 @@ Public Class ClsPCDInfo
                                     If fi1.Exists Then
                                         PcdExecutable = PCDInstallerFolder
                                         ' Clone is a MemberwiseClone, so each clone shares the
-                                        ' lists, the i_PCDVersions collection, the settings
-                                        ' handler and the version info object with this instance.
-                                        ' Only the string and Boolean fields are its own. Each
-                                        ' clone keeps the executable, display name, display
-                                        ' version and version subkey as they stand at this moment,
-                                        ' which is why those are assigned on Me just before
-                                        ' cloning.
+                                        ' lists and the i_PCDVersions collection with this
+                                        ' instance. Each clone keeps the executable, display name
+                                        ' and display version as they stand at this moment, which
+                                        ' is why those are assigned on Me just before cloning.
+                                        ' Its version info, subkeys, folders and settings handler
+                                        ' are then read again from its own executable.
                                         Dim ClonedPCDInfo As ClsPCDInfo = CType(Me.Clone(), ClsPCDInfo)
+                                        ClonedPCDInfo.GetAllInfoAboutThisPcdVersion(PcdExecutable)
                                         ClonedPCDInfo.PcdDisplayName = PcdDisplayName
                                         ' Hinzufügen der Version aufs Properties.
                                         i_PCDVersions.Add(ClonedPCDInfo)
