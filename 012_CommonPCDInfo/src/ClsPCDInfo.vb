@@ -861,11 +861,11 @@ Public Class ClsPCDInfo
                 ' 1. Register Current Directory (Binary 64) = 1000000  (Dezimal) = 64
                 oPcdSearchOptions.Subroutine_SearchesInCurrentDirectory = True
             End If
-            If (binaryString.Length > 7) AndAlso CStr(binaryString(7)) = "1" Then
+            If CStr(binaryString(7)) = "1" Then
                 ' 2. Register User Directory (Binary 128) = 10000000  (Dezimal) = 128 /Directory
                 oPcdSearchOptions.Subroutine_SearchesInUserDirectory = True
             End If
-            If (binaryString.Length > 8) AndAlso CStr(binaryString(8)) = "1" Then
+            If CStr(binaryString(8)) = "1" Then
                 ' 3. Current First /Directory
                 oPcdSearchOptions.Subroutine_SearchesInCurrentDirectoryFirst = True
             End If
